@@ -1,0 +1,24 @@
+Option Strict Off
+Option Explicit On
+Module DeclareRegistry
+    Public Declare Function GetComputerName Lib "kernel32" Alias "GetComputerNameA" (ByVal lpBuffer As String, ByRef nSize As Integer) As Integer
+
+    Public Sub gp_WritetoReg(ByRef BufferString As String, ByRef TheKey As String, ByRef TheKeyValue As String)
+        ' CreateSubKey also opens an existing subkey, so writing needs no existence check first.
+        With Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BufferString)
+            .SetValue(TheKey, TheKeyValue)
+            .Close()
+        End With
+    End Sub
+
+
+    Public Function gf_GetfromReg(ByRef keybuffer As String, ByRef KeyValue As String) As String
+        Dim Reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(keybuffer)
+        If Reg Is Nothing Then Return ""
+        ' A missing subkey returns "", but a missing value under an existing subkey returns
+        ' Nothing.
+        gf_GetfromReg = Reg.GetValue(KeyValue)
+        If Not Reg Is Nothing Then Reg.Close()
+    End Function
+
+End Module

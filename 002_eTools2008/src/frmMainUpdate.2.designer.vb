@@ -1,0 +1,59 @@
+Partial Class frmMainUpdate
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmbemployeeGrp1 As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents OptFromEmployeeGrp As System.Windows.Forms.RadioButton
+    Friend WithEvents OptAllEmployeeGrp As System.Windows.Forms.RadioButton
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Frev4 As System.Windows.Forms.GroupBox
+    Friend WithEvents OptFromActivityGrp As System.Windows.Forms.RadioButton
+    Friend WithEvents OptAllActivityGrp As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents optExpenseGrp As System.Windows.Forms.RadioButton
+    Friend WithEvents optExpense As System.Windows.Forms.RadioButton
+    Friend WithEvents OptFromExpenseGrp As System.Windows.Forms.RadioButton
+    Friend WithEvents OptAllExpenseGrp As System.Windows.Forms.RadioButton
+    Friend WithEvents cmbexpenseGrp2 As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents cmbexpenseGrp1 As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents FrEC3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+
+    Friend WithEvents MnuOther As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents frmMainUpdate_Fill_Panel As System.Windows.Forms.Panel
+    Friend WithEvents _frmMainUpdate_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frmMainUpdate_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frmMainUpdate_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frmMainUpdate_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents lblCurMulEmp As System.Windows.Forms.Label
+    Friend WithEvents txtCurMulEmp As System.Windows.Forms.TextBox
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents txtCurMulAct As System.Windows.Forms.TextBox
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents txtCurMulExp As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtCurMulProj As System.Windows.Forms.TextBox
+    Friend WithEvents OptVenGrp As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents ChkClientContact As System.Windows.Forms.CheckBox
+    Friend WithEvents grpMailSettings As System.Windows.Forms.GroupBox
+    Friend WithEvents Txt_Subj As System.Windows.Forms.TextBox
+    Friend WithEvents chkSkipEmail As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSaveEmailAddress As System.Windows.Forms.CheckBox
+    Friend WithEvents Txt_From As System.Windows.Forms.TextBox
+    Friend WithEvents txt_To As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents UltraTabControl1 As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents UltraTabPageControl1 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl2 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl3 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl4 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl5 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl6 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl7 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+End Class
