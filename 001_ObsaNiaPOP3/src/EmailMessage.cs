@@ -52,12 +52,12 @@ namespace ObsaNia.POP3
 		internal EmailMessage(string buffer, bool onlyHeader, long size) : base(buffer)
 		{
 			License.Evaluate();
-			allHeaders = mailHeader;
-			this.from = Utils.GetValueOfHeaderEx("From: ", mailHeader);
-			this.to = Utils.GetValueOfHeaderEx("To: ", mailHeader);
-			this.replyTo = Utils.GetValueOfHeader("Reply-To: ", mailHeader);
-			this.subject = Utils.GetValueOfHeader("Subject: ", mailHeader);
-			this.date = Utils.GetValueOfHeader("Date: ", mailHeader);
+			allHeaders = Header_;
+			this.from = Utils.GetValueOfHeaderEx("From: ", Header_);
+			this.to = Utils.GetValueOfHeaderEx("To: ", Header_);
+			this.replyTo = Utils.GetValueOfHeader("Reply-To: ", Header_);
+			this.subject = Utils.GetValueOfHeader("Subject: ", Header_);
+			this.date = Utils.GetValueOfHeader("Date: ", Header_);
 			this.size = size;
 			if(ContentType.ToLower().IndexOf("multipart") == -1 && // If Not Multipart
 			   ContentType.ToLower().IndexOf("application") == -1) // Body Data is not App
@@ -69,17 +69,17 @@ namespace ObsaNia.POP3
 				// then you should not check for <CR> \n<LF> to get the Body of the Message.
 				switch(ContentTransferEncoding.ToLower()) {
 				case "uuencode":
-					hasAttachment = true;
+					IsAnyAttachments_ = true;
 					this.ParseEmail(buffer, "");
 					body = Utils.GetTextMessage(buffer, "Uuencode", Charset);
 					break;
 				case "quoted-printable":
-					hasAttachment = true;
+					IsAnyAttachments_ = true;
 					this.ParseEmail(buffer, "");
 					body = Utils.GetTextMessage(buffer, "quoted-printable", Charset);
 					break;
 				default:
-					hasAttachment = false;
+					IsAnyAttachments_ = false;
 					if(onlyHeader == false) {
 						body = Utils.GetTextMessage(buffer, ContentTransferEncoding, Charset);
 					}
@@ -88,10 +88,10 @@ namespace ObsaNia.POP3
 				}
 			}
 			else {
-				hasAttachment = true;
+				IsAnyAttachments_ = true;
 				if(onlyHeader == false) {
 					// Boundary Is required if Body Contains Attachment
-					this.ParseEmail(buffer, "--" + Utils.GetIdenticalValueOfHeader("boundary", mailHeader));
+					this.ParseEmail(buffer, "--" + Utils.GetIdenticalValueOfHeader("boundary", Header_));
 					body = Utils.GetTextMessage(buffer, ContentTransferEncoding, Charset);
 				}
 			}
@@ -102,7 +102,7 @@ namespace ObsaNia.POP3
 
 		public string GetCustomHeader(string CustomHeaderName)
 		{
-			return Utils.GetValueOfHeader(CustomHeaderName + ": ", mailHeader);
+			return Utils.GetValueOfHeader(CustomHeaderName + ": ", Header_);
 		}
 
 		public static EmailMessage Parse(string emailText)
@@ -128,7 +128,7 @@ namespace ObsaNia.POP3
 		public override string ToString()
 		{
 			string s;
-			s = mailHeader + body;
+			s = Header_ + body;
 			if(s.EndsWith("\r\n.\r\n"))
 				s = s.Remove(s.Length - 5, 5);
 			if(s.StartsWith("+OK"))

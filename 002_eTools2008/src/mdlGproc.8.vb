@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports System.Data.OleDb
-Module mdlGproc
+Partial Module mdlGproc
     
     Public sSQLAc As String
     Public sSQLAGID As String
@@ -21,7 +21,6 @@ Module mdlGproc
     ''' it.
     ''' </summary>
     Dim OutputStream As System.IO.StreamWriter
-    Public isDirtyActivity As Boolean
 
     ''' <summary>
     ''' Writes up to three lines to OutputStream: activity groups, group details and activities.
