@@ -221,7 +221,7 @@ Public Class frmNavigator
             Isloaded_FrmNavigator = True
             ' Keeps everything before the last backslash of the executable path. For
             ' ...\Tools\app.exe it gives ...\Tools, with no trailing backslash.
-            AppPath = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf("\"))
+            AppPath = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
 
             ' State "2" means the form was closed maximized. Any other value restores the saved
             ' Top and Left.

@@ -86,7 +86,7 @@ Friend Module mdlGMain
         gs_Version = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).FileVersion
         gs_Major = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).FileMajorPart
         gs_Minor = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).FileMinorPart
-        AppPath = System.Windows.Forms.Application.ExecutablePath.Substring(0, System.Windows.Forms.Application.ExecutablePath.LastIndexOf("\"))
+        AppPath = System.IO.Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)
         gsHelpFilePath = AppPath + "\eTools9.chm"
         gi_askforDatafile = 0
         gs_SecurityOn = "False"
