@@ -65,19 +65,16 @@ Partial Public Class frmMainUpdate
             If sTemp <> "" Then chkMemoEC.Checked = CBool(sTemp)
             sTemp = gf_GetRegSetting(gs_BQKey, Me.Name & "\Projects", "chkMemoPL", "")
             If sTemp <> "" Then chkMemoPL.Checked = CBool(sTemp)
-            ' sTemp still holds the Projects memo value read just above. The whole restore block
-            ' depends on that one key, and the value must be exactly "1" after trimming. A stored
-            ' "True" checks chkMemoPL but does not pass this test, and then none of the settings
-            ' below are restored.
-            If sTemp.Trim = "1" Then
+            ' The saved addresses and filters come back only when Remember was saved checked.
+            If chkSaveEmailAddress.Checked Then
                 ' To and From are assigned even when their keys are empty, which clears them. The
                 ' GENERAL defaults after the block fill them in again. Subject is only replaced
                 ' when a value is stored.
                 sTemp = gf_GetRegSetting(gs_BQKey, Me.Name, "txt_To", "")
                 txt_To.Text = sTemp
-                sTemp = gf_GetRegSetting(gs_BQKey, Me.Name, "txt_from", "")
+                sTemp = gf_GetRegSetting(gs_BQKey, Me.Name, "Txt_From", "")
                 Txt_From.Text = sTemp
-                sTemp = gf_GetRegSetting(gs_BQKey, Me.Name, "txt_subj", "")
+                sTemp = gf_GetRegSetting(gs_BQKey, Me.Name, "Txt_Subj", "")
                 If sTemp <> "" Then Txt_Subj.Text = sTemp
 
                 ' Each option is assigned only when its key exists, and in this fixed order. When

@@ -176,12 +176,12 @@ Partial Public Class FrmStartUp
 
                 ' Each registry value replaces a field only when it is non-empty, so values
                 ' already in the form survive a missing entry.
-                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "txtSMTPServer", "")
+                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "SMTPServer", "")
                 If ls_Configdata <> "" Then
                     txtSMTPServer.Text = ls_Configdata
                 End If
 
-                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "txtSMTPPort", "")
+                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "SMTPPort", "")
                 If ls_Configdata <> "" Then
                     txtSPort.Text = ls_Configdata
                 End If
@@ -189,7 +189,7 @@ Partial Public Class FrmStartUp
                 Ee.Visible = True
             Case "SendData"
                 '### FOR POP SETTINGS ###
-                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "txtPOPServer", "")
+                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "POPServer", "")
                 If ls_Configdata <> "" Then
                     txtPOPServer.Text = ls_Configdata
                 Else
@@ -199,22 +199,22 @@ Partial Public Class FrmStartUp
                 End If
 
                 '####UserName
-                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "txtUserName", "")
+                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "POPUserName", "")
                 If ls_Configdata <> "" Then
                     txtUserName.Text = ls_Configdata
                 End If
                 '####UserPassword
-                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "txtUserPassword", "")
+                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "POPUserPassword", "")
                 If ls_Configdata <> "" Then
                     ' The stored POP password is passed through DoDecrypt before it is shown.
                     txtUserPassword.Text = DoDecrypt(ls_Configdata)
                 End If
 
-                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "TxtEmailFrom", "")
+                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "EmailFrom", "")
                 If ls_Configdata <> "" Then
                     TxtEmailFrom.Text = ls_Configdata
                 End If
-                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "txtPOPPort", "")
+                ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "POPPort", "")
                 If ls_Configdata <> "" Then
                     txtPort.Text = ls_Configdata
                 End If
@@ -230,7 +230,7 @@ Partial Public Class FrmStartUp
                 ' Only when GotoAdvSettings is checked does the wizard go through the SMTPSettings
                 ' page. Otherwise that page is skipped.
                 If GotoAdvSettings.Checked Then
-                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "chkUseSMTPAuth", "")
+                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "Authenticate", "")
                     If ls_Configdata <> "" Then
                         ' Checked is assigned a String, which Option Strict Off converts at run
                         ' time; a stored value that is not a Boolean string such as "True" or
@@ -238,39 +238,39 @@ Partial Public Class FrmStartUp
                         ' buttons filled from the registry below follow the same rule.
                         chkUseSMTPAuth.Checked = ls_Configdata
                     End If
-                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "cmbAuthenticate", "")
+                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "Authentication", "")
                     If ls_Configdata <> "" Then
                         cmbAuthenticate.Text = ls_Configdata
                     End If
-                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "", "")
+                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "PickupDirectory", "")
                     If ls_Configdata <> "" Then
                         txtDirName.Text = ls_Configdata
                         If cmbDelivery.Text.Trim() = "Specified Pickup Directory" Then
                             txtDirName.Enabled = True
                             cmdPickDir.Enabled = True
-                            ls_Configdata = gf_GetRegSetting("ET90", Me.Name, "PickupDirectory", "")
+                            ls_Configdata = gf_GetRegSetting("ET90", "frmEmailSettings", "PickupDirectory", "")
                             txtDirName.Text = ls_Configdata
                         End If
                     End If
 
-                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "cmbSendUsing", "")
+                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "DeliveryMethod", "")
                     If ls_Configdata <> "" Then
                         cmbDelivery.Text = ls_Configdata
                     End If
                     '###
-                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "txtSMTPUserName", "")
+                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "UserName", "")
                     If ls_Configdata <> "" Then
                         txtSMTPUserName.Text = ls_Configdata
                     End If
-                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "txtSMTPPassword", "")
+                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "UserPassword", "")
                     If ls_Configdata <> "" Then
-                        txtSMTPPassword.Text = ls_Configdata
+                        txtSMTPPassword.Text = DoDecrypt(ls_Configdata)
                     End If
-                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "txtSMTPPort", "")
+                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "SMTPPort", "")
                     If ls_Configdata <> "" Then
                         txtSMTPPort.Text = ls_Configdata
                     End If
-                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "txtPOPPort", "")
+                    ls_Configdata = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "POPPort", "")
                     If ls_Configdata <> "" Then
                         txtPopPort.Text = ls_Configdata
                     End If

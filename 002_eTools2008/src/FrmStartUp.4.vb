@@ -67,7 +67,7 @@ Partial Public Class FrmStartUp
             End If
 
             If txtSSendFrom.Text <> "" Then
-                Call gf_SaveRegSetting(gs_BQKey, "GENERAL", "EmailFrom", txtSSendFrom.Text)
+                Call gf_SaveRegSetting(gs_BQKey, "GENERAL", "txtSSendFrom", txtSSendFrom.Text)
             End If
 
 
@@ -82,6 +82,7 @@ Partial Public Class FrmStartUp
             Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "Authenticate", chkUseSMTPAuth.Checked)
             Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "Authentication", cmbAuthenticate.Text)
             Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "DeliveryMethod", cmbDelivery.Text)
+            Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "PickupDirectory", txtDirName.Text)
 
             Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "UseSSL", chkUseSSL.Checked.ToString())
             Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "UsePOPSSL", chkUseSSLPOP.Checked.ToString())
@@ -90,16 +91,16 @@ Partial Public Class FrmStartUp
             If txtPopPort.Text = "" Then
                 ' When the POP port box is blank, the value of txtPort is saved instead; the SMTP
                 ' port below falls back to txtSPort the same way.
-                Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "txtPOPPort", txtPort.Text)
+                Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "POPPort", txtPort.Text)
             Else
-                Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "txtPOPPort", txtPopPort.Text)
+                Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "POPPort", txtPopPort.Text)
             End If
 
             'SMTP Port
             If txtSMTPPort.Text = "" Then
-                Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "txtSMTPPort", txtSPort.Text)
+                Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "SMTPPort", txtSPort.Text)
             Else
-                Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "txtSMTPPort", txtSMTPPort.Text)
+                Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "SMTPPort", txtSMTPPort.Text)
             End If
 
 

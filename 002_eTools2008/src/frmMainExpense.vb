@@ -56,9 +56,9 @@ Public Class frmMainExpense
             If sTemp.Trim = "1" Then
                 sTemp = gf_GetRegSetting(gs_BQKey, Me.Name, "txt_To", "")
                 txt_To.Text = sTemp
-                sTemp = gf_GetRegSetting(gs_BQKey, Me.Name, "txt_from", "")
+                sTemp = gf_GetRegSetting(gs_BQKey, Me.Name, "Txt_From", "")
                 Txt_From.Text = sTemp
-                sTemp = gf_GetRegSetting(gs_BQKey, Me.Name, "txt_subj", "")
+                sTemp = gf_GetRegSetting(gs_BQKey, Me.Name, "Txt_Subj", "")
                 If sTemp <> "" Then Txt_Subj.Text = sTemp
                 sTemp = gf_GetRegSetting(gs_BQKey, Me.Name, "optAllEmp", "")
                 ' Options were saved as "True"/"False" and check boxes as "0"/"1", and CBool reads
@@ -570,6 +570,7 @@ Public Class frmMainExpense
             ' Other info is offered before time entries.
             If CA_Update_both_Done = True Then
                 If MessageBox.Show("Do you like to send other info data too?", "Question", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
+                    gp_FillTermsANDCurrencyDataTables(0)
                     gp_CreateOther(frmMainUpdate.DefInstance)
                 End If
             End If

@@ -599,12 +599,12 @@ Partial Public Class frmMaintime
                     txt_To.Text = lsRVal
                 End If
 
-                lsRVal = gf_GetRegSetting(gs_BQKey, Name, "txt_from", "")
+                lsRVal = gf_GetRegSetting(gs_BQKey, Name, "Txt_From", "")
                 If lsRVal <> "" Then
                     Txt_From.Text = lsRVal
                 End If
 
-                lsRVal = gf_GetRegSetting(gs_BQKey, Name, "txt_subj", "")
+                lsRVal = gf_GetRegSetting(gs_BQKey, Name, "Txt_Subj", "")
                 If lsRVal <> "" Then
                     Txt_Subj.Text = lsRVal
                 End If
@@ -968,6 +968,7 @@ Partial Public Class frmMaintime
 
                 If booTInfo Then
                     If MessageBox.Show("Do you like to send other info data too?", "Question", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                        gp_FillTermsANDCurrencyDataTables(0)
                         gp_CreateOther(frmMainUpdate.DefInstance)
                     End If
                 End If

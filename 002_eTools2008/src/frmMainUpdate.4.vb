@@ -9,4 +9,14 @@ Partial Public Class frmMainUpdate
 		If Not objBQInstrumentGlobal Is Nothing Then objBQInstrumentGlobal.StartUsageTrack(Me.Name)
 		
 	End Sub
+	
+	''' <summary>
+	''' Closing runs the Closing handler, which saves the settings and clears IsLoaded_frmMainUpdate.
+	''' </summary>
+	Private Sub cmdclose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdclose.Click
+		Try
+			Me.Close()
+		Catch ex As Exception
+		End Try
+	End Sub
 End Class

@@ -3,11 +3,6 @@ Option Explicit On
 Imports BQTimeLock90Net.Timelock
 Partial Public Class frmMainUpdate
     Inherits System.Windows.Forms.Form
-    ''' <summary>
-    ''' Dim at class level makes these four flags Private. Each starts False on every new instance
-    ''' of the form. Only the client, project, activity and expense kinds have a flag here.
-    ''' </summary>
-    Dim isDirtyClient, isDirtyProject, isDirtyActivity, isDirtyExpense As Boolean
 #Region "Default Instance"
 
     ''' <summary>

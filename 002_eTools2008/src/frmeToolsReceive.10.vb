@@ -480,9 +480,9 @@ Partial Public Class frmeToolsReceive
                             ''------------------------------------------------------------
                             dRows = g_dsTC.Tables("TERMS").Select("Name='" & MyDataArrayClient(x + 39).Trim.Replace("'", "''") & "'")
                             If dRows.Length > 0 Then
-                                ' TermID is set only when g_dsTC already holds a TERMS row with
-                                ' this name. Otherwise the column keeps its current value, even if
-                                ' a term was just added above.
+                                ' TermID is set only when g_dsTC holds a TERMS row with this name
+                                ' (fp_AddMissingTerm adds one for a term it creates). Otherwise the
+                                ' column keeps its current value.
                                 sSQL &= ", TermID='" & dRows(0).Item("TermID").ToString & "' "
                             End If
 

@@ -96,6 +96,9 @@ Partial Public Class frmeToolsReceive
 				DupeTEUncheck.Enabled = True
 			End If
 			
+			chkDupeEEOverwrite.Checked = gf_GetRegSetting(gs_BQKey, Me.Name, "chkDupeEEOverwrite", "1")
+			chkDupeEENew.Checked = gf_GetRegSetting(gs_BQKey, Me.Name, "chkDupeEENew", "0")
+			
 			optELNoCopy.Checked = gf_GetRegSetting(gs_BQKey, Me.Name, "optELNoCopy", "1")
 			optELCopy.Checked = gf_GetRegSetting(gs_BQKey, Me.Name, "optELCopy", "0")
 			optELAskCopy.Checked = gf_GetRegSetting(gs_BQKey, Me.Name, "optELAskCopy", "0")
@@ -119,6 +122,10 @@ Partial Public Class frmeToolsReceive
 			OptClientNO.Checked = gf_GetRegSetting(gs_BQKey, Me.Name, "OptClientNO", "0")
 			OptClientABO.Checked = gf_GetRegSetting(gs_BQKey, Me.Name, "OptClientABO", "1")
 			OptClientO.Checked = gf_GetRegSetting(gs_BQKey, Me.Name, "OptClientO", "0")
+			
+			OptCliConNO.Checked = gf_GetRegSetting(gs_BQKey, Me.Name, "OptCliConNO", "0")
+			OptCliConABO.Checked = gf_GetRegSetting(gs_BQKey, Me.Name, "OptCliConABO", "1")
+			OptCliConO.Checked = gf_GetRegSetting(gs_BQKey, Me.Name, "OptCliConO", "0")
 			
 			OptActivityNO.Checked = gf_GetRegSetting(gs_BQKey, Me.Name, "OptActivityNO", "0")
 			OptActivityABO.Checked = gf_GetRegSetting(gs_BQKey, Me.Name, "OptActivityABO", "1")
@@ -230,11 +237,11 @@ Partial Public Class frmeToolsReceive
 			End If
 			' DOWNLOAD_NEVER takes precedence over CHECK_EMAIL. If neither is true, the three
 			' schedule boxes keep their designer state.
-			If gf_GetRegSetting(gs_BQKey, "FrmStartup", "DOWNLOAD_NEVER", "") Then
+			If gf_GetRegSetting(gs_BQKey, "FrmStartup", "DOWNLOAD_NEVER", "False") Then
 				chkOnExit.Checked = False
 				chkOnStartup.Checked = False
 				ChkMinutes.Checked = False
-			ElseIf gf_GetRegSetting(gs_BQKey, "FrmStartup", "CHECK_EMAIL", "") Then 
+			ElseIf gf_GetRegSetting(gs_BQKey, "FrmStartup", "CHECK_EMAIL", "False") Then 
 				If UCase(gf_GetRegSetting(gs_BQKey, "FrmStartup", "DOWNLOAD_EXIT", "False")) = "TRUE" Then
 					chkOnExit.Checked = True
 				Else

@@ -51,6 +51,8 @@ Partial Public Class frmeToolsReceive
             gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "optELAskCopy", CStr(Me.optELAskCopy.Checked))
             ' This key is also a numeric check state, unlike the Boolean text around it.
             gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "chkELDupe", CStr(Me.chkELDupe.CheckState))
+            gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "chkDupeEEOverwrite", CStr(Me.chkDupeEEOverwrite.Checked))
+            gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "chkDupeEENew", CStr(Me.chkDupeEENew.Checked))
 
             gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "OptProjectNO", CStr(Me.OptProjectNO.Checked))
             gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "OptProjectABO", CStr(Me.OptProjectABO.Checked))
@@ -59,6 +61,10 @@ Partial Public Class frmeToolsReceive
             gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "OptClientNO", CStr(Me.OptClientNO.Checked))
             gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "OptClientABO", CStr(Me.OptClientABO.Checked))
             gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "OptClientO", CStr(Me.OptClientO.Checked))
+
+            gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "OptCliConNO", CStr(Me.OptCliConNO.Checked))
+            gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "OptCliConABO", CStr(Me.OptCliConABO.Checked))
+            gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "OptCliConO", CStr(Me.OptCliConO.Checked))
 
             gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "OptActivityNO", CStr(Me.OptActivityNO.Checked))
             gf_SaveRegSetting(mdlGMain.gs_BQKey, Me.Name, "OptActivityABO", CStr(Me.OptActivityABO.Checked))

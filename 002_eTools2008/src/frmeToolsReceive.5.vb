@@ -131,7 +131,7 @@ Partial Public Class frmeToolsReceive
                                 ' The preview is cut back to start at the first "Dupe" message,
                                 ' keeping only duplicate notices.
                                 k = InStr(txtPreview.Text, "Dupe")
-                                k = k - 1
+                                k = Math.Max(k - 1, 0)
                             End If
 
                             txtPreview.Text = txtPreview.Text.Substring(k) & vbCrLf & "Dupe " & gs_TimeEntry_CusLabels(0) & " Record Found at " & iErrorLineCount & "  --  Ignored!"
@@ -171,7 +171,7 @@ Partial Public Class frmeToolsReceive
                                     ElseIf optTECopy.Checked Then
 
                                         sProject = vRecords(i + 3).Trim & ""
-                                        sEmployee = vRecords(i + 36).Trim & ""
+                                        sEmployee = vRecords(i + 38).Trim & ""
                                         'Add missing Employee, Project and Client if Options != "do not add"
                                         Call fp_AddMissingEmpProjCli(sProject, sEmployee, vRecords(i + 2).Trim, "", "")
                                         'ENd Add missing
@@ -190,8 +190,8 @@ Partial Public Class frmeToolsReceive
                                             sProject = vRecords(i + 3).Trim & ""
 
 
-                                            ' In this path the employee passed is "ETIME", not
-                                            ' field 36 as in the copy path.
+                                            ' In this path the client passed (in sEmployee) is "ETIME", not
+                                            ' the client field 38 as in the copy path.
                                             sEmployee = "ETIME"
                                             'Add missing Employee, Project and Client if Options != "do not add"
                                             Call fp_AddMissingEmpProjCli(sProject, sEmployee, vRecords(i + 2).Trim, "", "")

@@ -134,7 +134,7 @@ Partial Public Class frmeToolsReceive
                                 'Cut out preceeding Notice and Individual Record and those counts from Start Position
                                 li_Pos = InStr(txtPreview.Text, "Dupe", CompareMethod.Binary)
                                 'Count before
-                                li_Pos = li_Pos - 1
+                                li_Pos = Math.Max(li_Pos - 1, 0)
                             End If
                             txtPreview.Text = txtPreview.Text.Substring(li_Pos) & vbCrLf & "Dupe " & gs_Client_CusLabels(0) & " Found at " & iCount & "  --  Ignored!"
 

@@ -83,7 +83,7 @@ Partial Public Class frmeToolsReceive
                             ' from the first "Dupe" note and drops what was written before it.
                             If iCount > 1 Then
                                 x = InStr(txtPreview.Text, "Dupe")
-                                x = x - 1
+                                x = Math.Max(x - 1, 0)
                             End If
                             txtPreview.Text = txtPreview.Text.Substring(x) & vbCrLf & "Dupe " & gs_Project_CusLabels(0) & " Control Found at " & iCount & "  --  Ignored!"
 
@@ -364,7 +364,7 @@ ProgressIt:
                             Dim x As Int32 = 0
                             If iCount > 1 Then
                                 x = InStr(txtPreview.Text, "Dupe")
-                                x = x - 1
+                                x = Math.Max(x - 1, 0)
                             End If
                             txtPreview.Text = txtPreview.Text.Substring(x) & vbCrLf & "Dupe " & gs_Project_CusLabels(0) & " Control Found at " & iCount & "  --  Ignored!"
 

@@ -125,6 +125,7 @@ Friend Module mdlGMain
 
             'Added the Company name on splash - scr 3974
             Call gp_GetCompanyInfo()
+            objSplash.lblCoName.Text = gs_CoName
             objSplash.pbar.Value = 50
 
             Application.DoEvents()

@@ -42,6 +42,7 @@ Partial Friend Module mdlGproc
                 rsPC = rsPCCommand.ExecuteReader
 
                 'Now send project data
+                MyDataPC = ""
                 MyDataPC = MyDataPC & vbTab & "<PC>"
 
                 While rsPC.Read
@@ -161,6 +162,7 @@ SkipSQLFill:
                 rsTerms = rsTermsCommand.ExecuteReader
 
                 'Now send terms data
+                MyDataTER = ""
                 MyDataTER = MyDataTER & vbTab & "<TER>"
 
                 While rsTerms.Read

@@ -277,6 +277,8 @@ ErrHandler:
                             ' rate of 100 with "1.5" writes 150. Text that does not convert raises
                             ' an error handled by ErrHandler.
                             MyDataActivity = MyDataActivity & vbTab & recDataActivity("AC_CostRate") * frmMainUpdate.DefInstance.txtCurMulAct.Text
+                        Else
+                            MyDataActivity = MyDataActivity & vbTab
                         End If
                     End If
                     'AC_BillRate
@@ -286,6 +288,8 @@ ErrHandler:
                         If Not (IsDBNull(recDataActivity("AC_BillRate"))) Then
                             ' Uses the same multiplier and conversion as the cost rate above.
                             MyDataActivity = MyDataActivity & vbTab & recDataActivity("AC_BillRate") * frmMainUpdate.DefInstance.txtCurMulAct.Text
+                        Else
+                            MyDataActivity = MyDataActivity & vbTab
                         End If
                     End If
                     'IsInActive

@@ -36,6 +36,8 @@ Partial Module mdlGproc
                         ' The multiplier text is converted implicitly. For example, a cost of 10
                         ' with a multiplier of "1.5" writes 15.
                         MyDataExpense = MyDataExpense + (vbTab & rscontrol.Item("ExpCost") * frmMainUpdate.DefInstance.txtCurMulExp.Text)
+                    Else
+                        MyDataExpense = MyDataExpense & vbTab
                     End If
                     MyDataExpense = MyDataExpense + (vbTab & rscontrol.Item("ExpMarkup") & "")
                     MyDataExpense = MyDataExpense + (vbTab & rscontrol.Item("ExpBillable") & "")

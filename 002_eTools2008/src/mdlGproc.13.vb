@@ -60,6 +60,8 @@ Partial Module mdlGproc
                     Else
                         If IsDBNull(rsProject("ProjectConAmt")) = False Then
                             MyDataProject = MyDataProject + (vbTab & rsProject("ProjectConAmt") * frmMainUpdate.DefInstance.txtCurMulProj.Text)
+                        Else
+                            MyDataProject = MyDataProject & vbTab
                         End If
                     End If
                     MyDataProject = MyDataProject + (vbTab & rsProject("ProjectStartDate"))
@@ -166,8 +168,9 @@ Partial Module mdlGproc
                 rsProject = Nothing
                 cm.Dispose()
                 cm = Nothing
-                ' The counts are reset so that a later call writes nothing until they are set
-                ' again.
+                ' The counts and the fee-schedule and budget blocks are reset so that a later call
+                ' writes nothing until they are set again.
+                MyDataFeeSchedule = "" : MyDataFeeSchDetail = "" : MyDataEFeeSchedule = "" : MyDataEFeeSchDetail = "" : MyDataBudget = "" : MyDataBudgetActivity = "" : MyDataBudgetExpense = ""
                 rsPRCount = 0
                 rsFSPRcount = 0
                 rsFSDCount = 0

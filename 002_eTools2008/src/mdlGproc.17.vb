@@ -92,20 +92,17 @@ Partial Module mdlGproc
                             FolderDest = FolderDest & "\"
                             Try
 
-                                ' Attachments are saved only while ChkDelete2 is on. Only names
-                                ' whose last two characters are TE, EL or OT (in any case) are
-                                ' saved, so "data.MTE" is kept. Any other attachment makes the
-                                ' whole message be deleted.
-                                If CBool(gf_GetRegSetting(gs_BQKey, "frmeToolsReceive", "ChkDelete2", "1")) Then
-                                    If UCase(Microsoft.VisualBasic.Right(att.FileName, 2)) <> "TE" And UCase(Microsoft.VisualBasic.Right(att.FileName, 2)) <> "EL" And UCase(Microsoft.VisualBasic.Right(att.FileName, 2)) <> "OT" Then
-                                        mail_connection.DeleteMessage(i)
-                                    Else
-                                        ' Any path in the attachment name is stripped, so the file
-                                        ' always lands directly in FolderDest.
-                                        Dim attFileName As String = System.IO.Path.GetFileName(att.FileName)
-                                        If attFileName <> "" Then
-                                            att.Save(FolderDest + attFileName)
-                                        End If
+                                ' Only names whose last two characters are TE, EL or OT (in any
+                                ' case) are saved, so "data.MTE" is kept. With ChkDelete2 on, any
+                                ' other attachment makes the whole message be deleted.
+                                If UCase(Microsoft.VisualBasic.Right(att.FileName, 2)) <> "TE" And UCase(Microsoft.VisualBasic.Right(att.FileName, 2)) <> "EL" And UCase(Microsoft.VisualBasic.Right(att.FileName, 2)) <> "OT" Then
+                                    If CBool(gf_GetRegSetting(gs_BQKey, "frmeToolsReceive", "ChkDelete2", "1")) Then mail_connection.DeleteMessage(i)
+                                Else
+                                    ' Any path in the attachment name is stripped, so the file
+                                    ' always lands directly in FolderDest.
+                                    Dim attFileName As String = System.IO.Path.GetFileName(att.FileName)
+                                    If attFileName <> "" Then
+                                        att.Save(FolderDest + attFileName)
                                     End If
                                 End If
 
@@ -209,7 +206,7 @@ Partial Module mdlGproc
                 If data = "Receive" Then
                     frmeToolsReceive.DefInstance.UltraTabControl1.Tabs("Receive Data").Selected = True
                 ElseIf data = "Settings" Then
-                    frmeToolsReceive.DefInstance.UltraTabControl1.Tabs("Download Settings And Options").Selected = True
+                    frmeToolsReceive.DefInstance.UltraTabControl1.Tabs("Download Settings and Options").Selected = True
                 ElseIf data = "Rules" Then
                     frmeToolsReceive.DefInstance.UltraTabControl1.Tabs("Rules").Selected = True
                 End If

@@ -148,6 +148,8 @@ Partial Module mdlGproc
                         ' Option Strict Off converts the multiplier text to a number. For example,
                         ' a rate of 100 with a multiplier of "1.5" writes 150.
                         sFileData += vbTab & rdrPrime.Item("TEBillRate") * frmMaintime.DefInstance.txtCurMul.Text.Trim()
+                    Else
+                        sFileData = sFileData & vbTab
                     End If
 
                 End If
@@ -165,6 +167,8 @@ Partial Module mdlGproc
                 Else
                     If Not IsDBNull(rdrPrime.Item("TECostRate")) Then
                         sFileData += vbTab & rdrPrime.Item("TECostRate") * frmMaintime.DefInstance.txtCurMul.Text.Trim()
+                    Else
+                        sFileData = sFileData & vbTab
                     End If
 
                 End If

@@ -138,6 +138,8 @@ Partial Module mdlGproc
                 Else
                     If Not IsDBNull(l_Rs("ELCost")) Then
                         s_ExpensExp += vbTab & l_Rs("ELCost") * frmMainExpense.DefInstance.txtCurMul.Text
+                    Else
+                        s_ExpensExp = s_ExpensExp & vbTab
                     End If
                 End If
                 s_ExpensExp += vbTab & l_Rs("ELMarkup")
@@ -152,6 +154,8 @@ Partial Module mdlGproc
                         ' markup 20, taxes 5+3+0: 15 * 2 * 1.2 * 1.08 = 38.88.
                         Dim dblELChgAmt As Double = dblCurCost * l_Rs("ELUnits") * (1 + (l_Rs("ELMarkup") / 100)) * (1 + (l_Rs("ELTax1") + l_Rs("ELTax2") + l_Rs("ELTax3")) / 100)
                         s_ExpensExp = s_ExpensExp & vbTab & dblELChgAmt
+                    Else
+                        s_ExpensExp = s_ExpensExp & vbTab
                     End If
                 End If
                 If frmMainExpense.DefInstance.chkMemo.Checked = False Then
@@ -255,8 +259,8 @@ Partial Module mdlGproc
             End With
 
             strValue = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "Authenticate", "")
-            ' The stored host, port, delivery method and credentials are applied only when
-            ' Authenticate is true. Otherwise SmtpClient keeps its defaults.
+            ' The stored port, delivery method and credentials are applied only when
+            ' Authenticate is true; the host is read again below in any case.
             If (strValue <> "") Then
                 If (CBool(strValue) = True) Then
                     'Get Email Settings
@@ -314,7 +318,9 @@ Partial Module mdlGproc
 
             ' support SSL
             strValue = gf_GetRegSetting("ET90", "frmEmailSettings", "UseSSL", "")
-            SmtpMail.EnableSsl = CBool(strValue)
+            SmtpMail.EnableSsl = strValue <> "" AndAlso CBool(strValue)
+            strValue = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "SMTPServer", "")
+            If (strValue <> "") Then SmtpMail.Host = strValue
 
             'send email
             Try

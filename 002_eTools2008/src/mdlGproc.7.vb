@@ -249,9 +249,9 @@ Partial Module mdlGproc
                 .Attachments.Add(eMailAttach)
             End With
 
-            ' Server, port, delivery and credential settings are applied only when Authenticate is
-            ' stored as true. Otherwise SmtpClient keeps its defaults. CBool throws on text that
-            ' is not a boolean.
+            ' Port, delivery and credential settings are applied only when Authenticate is stored
+            ' as true; the server is read again below in any case. CBool throws on text that is
+            ' not a boolean.
             sAuth = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "Authenticate", "")
             If sAuth <> "" Then
                 If CBool(sAuth) Then
@@ -318,6 +318,10 @@ Partial Module mdlGproc
             sAuth = gf_GetRegSetting("ET90", "frmEmailSettings", "UseSSL", "")
             ' Applied whether or not Authenticate is set. A missing value leaves SSL off.
             eMailClient.EnableSsl = sAuth <> "" AndAlso CBool(sAuth)
+            sAuth = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "SMTPServer", "")
+            If sAuth <> "" Then
+                eMailClient.Host = sAuth
+            End If
 
             ' A send failure is only reported, not rethrown, so the file is still deleted below.
             Try

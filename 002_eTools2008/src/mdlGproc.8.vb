@@ -17,8 +17,8 @@ Partial Module mdlGproc
     Public MyDataActivity As String
 
     ''' <summary>
-    ''' This must be open before fp_SendActGrp runs. Nothing in this module opens, flushes or closes
-    ''' it.
+    ''' The .ot file that gp_CreateOther opens and closes; fp_SendActGrp and the other fp_Send*
+    ''' writers write their sections into it.
     ''' </summary>
     Dim OutputStream As System.IO.StreamWriter
 
