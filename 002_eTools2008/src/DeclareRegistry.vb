@@ -16,8 +16,9 @@ Module DeclareRegistry
         Dim Reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(keybuffer)
         If Reg Is Nothing Then Return ""
         ' A missing subkey returns "", but a missing value under an existing subkey returns
-        ' Nothing.
-        gf_GetfromReg = Reg.GetValue(KeyValue)
+        ' Nothing. Value names match without regard to case, as on Windows.
+        Dim ls_Name As String = KeyValue
+        gf_GetfromReg = Reg.GetValue(Array.Find(Reg.GetValueNames(), Function(n) String.Compare(n, ls_Name, True) = 0))
         If Not Reg Is Nothing Then Reg.Close()
     End Function
 

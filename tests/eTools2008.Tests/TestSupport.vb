@@ -1,0 +1,76 @@
+''' <summary>
+''' What the tests share: a company file made from the shipped schema, opened the way Sub main
+''' opens it, and the answers to the program's message boxes.
+''' </summary>
+Public Module TestSupport
+    Public Const ProgramKey As String = "Software\BRINOMEX\ET90"
+
+    ''' <summary>A new company file made from schema.sql with Debian's sqlite3.</summary>
+    Public Function MakeCompanyFile(Optional ByVal extraSql As String = "") As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "etools-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim file As String = Path.Combine(folder, "company.mdb")
+        RunSql(file, IO.File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "schema.sql")) & vbLf & extraSql)
+        Return file
+    End Function
+
+    ''' <summary>Runs SQL on a company file with sqlite3, outside the program; returns what it prints.</summary>
+    Public Function RunSql(ByVal file As String, ByVal sql As String) As String
+        Dim info As New ProcessStartInfo("sqlite3", "-batch """ & file & """")
+        info.UseShellExecute = False
+        info.RedirectStandardInput = True
+        info.RedirectStandardOutput = True
+        Using sqlite As Process = Process.Start(info)
+            sqlite.StandardInput.Write(sql)
+            sqlite.StandardInput.Close()
+            Dim output As String = sqlite.StandardOutput.ReadToEnd()
+            sqlite.WaitForExit()
+            Return output.Trim()
+        End Using
+    End Function
+
+    ''' <summary>Points the program's registry at the file and opens it as Sub main does.</summary>
+    Public Sub OpenCompanyFile(ByVal file As String)
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        Num_of_open_Cn = 0
+        gp_WritetoReg(ProgramKey, "DataProvider", "JET")
+        gp_WritetoReg(ProgramKey, "Database", file)
+        gp_GetDBInfo("REG")
+        Assert.True(gb_fileOK, "the company file did not open")
+        gp_GetCompanyInfo()
+        gp_cnGlobal(True)
+    End Sub
+End Module
+
+''' <summary>
+''' Answers every message box the program shows while it is in use, and keeps their texts.
+''' </summary>
+Public Class MessageBoxes
+    Implements IDisposable
+    Public ReadOnly Texts As New List(Of String)
+    Private ReadOnly answer As DialogResult
+    Private WithEvents timer As New Timer With {.Interval = 50}
+
+    Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK)
+        Me.answer = answer
+        timer.Start()
+    End Sub
+
+    Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
+        Dim forms As New List(Of Form)
+        For Each f As Form In Application.OpenForms
+            forms.Add(f)
+        Next
+        For Each f As Form In forms
+            Dim text As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If text Is Nothing Then Continue For
+            Texts.Add(f.Text & ": " & CStr(text.GetValue(f)))
+            f.DialogResult = answer
+            f.Close()
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+    End Sub
+End Class
