@@ -148,8 +148,8 @@ Friend Module mdlGMain
                     gs_ProdCode = "ET08E"
                     gs_ProdName = "BillQuick eTools Enterprise"
                 Else
-                    Application.Exit()
                     MessageBox.Show("The License Key / Company Name could not be validated!" & vbCrLf & "eTools will be terminated.", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Application.Exit()
                     Call DeclareRegistry.gp_WritetoReg("software\BRINOMEX\ET90", "Database", "")
                     End
                 End If
@@ -662,7 +662,7 @@ l_exit:
         Dim Li_Position As Integer
         Dim C_MessageString As String = Space(80)
         Dim Li_length As Integer = Len(C_MessageString)
-        Dim Li As Integer = GetComputerName(C_MessageString, Li_length)
+        C_MessageString = Environment.MachineName & vbNullChar 'the name as GetComputerName (kernel32) leaves it in the buffer
         Li_Position = InStr(C_MessageString, vbNullChar)
         If Li_Position > 0 Then
             C_MessageString = Left(C_MessageString, Li_Position - 1)

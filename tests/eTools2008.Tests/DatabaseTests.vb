@@ -21,4 +21,65 @@ Public Class DatabaseTests
             Assert.Contains(boxes.Texts, Function(t) t.Contains("8.00"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CountHonoursDateRangeAndYesNoFilter()
+        ' Range 3/2/2008 to 3/10/2008, both ends in; read day first it would take in 3 May and 11 March.
+        Dim file As String = MakeCompanyFile( _
+            "INSERT INTO TimeEntry (TEID, TEDate, TEBill) VALUES " & _
+            "('00000000-0000-0000-0000-000000000001', '2008-03-02 00:00:00', -1), " & _
+            "('00000000-0000-0000-0000-000000000002', '2008-03-10 00:00:00', -1), " & _
+            "('00000000-0000-0000-0000-000000000003', '2008-03-05 00:00:00', 0), " & _
+            "('00000000-0000-0000-0000-000000000004', '2008-03-11 00:00:00', -1), " & _
+            "('00000000-0000-0000-0000-000000000005', '2008-05-03 00:00:00', -1);")
+        Using boxes As New MessageBoxes
+            OpenCompanyFile(file)
+            ' As frmMaintime's Refresh builds it with a date range and Billable checked.
+            gs_sSQLTE = "SELECT * FROM TimeEntry WHERE ((TimeEntry.TransactionID) Is Null)" & _
+                " AND ( TEDate BETWEEN #" & MakeUSDATE(#3/2/2008#) & "# AND #" & MakeUSDATE(#3/10/2008#) & "# )" & _
+                " AND (TEBill = -1 ) ORDER BY TimeEntry.TEDate;"
+            gp_BuildRS()
+            Assert.Equal(" Selected Records = 2", frmMaintime.DefInstance.Label10.Text)
+            Assert.Empty(boxes.Texts)
+        End Using
+        frmMaintime.DefInstance.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AdapterWithCommandBuilderInsertsAndUpdatesRows()
+        Dim file As String = MakeCompanyFile( _
+            "INSERT INTO BudgetActivity (BAID, BudgetID, EmployeeID, BADescription, BARate, BAHours) " & _
+            "VALUES ('11111111-2222-3333-4444-555555555555', 'B1', 'E1', 'Design', 50, 10);")
+        Dim data() As String = { _
+            "aaaaaaaa-bbbb-cccc-dddd-eeeeeeeeeeee", "B1", "E2", "Drafting", "40", "5", "", "", "", "", "", _
+            "11111111-2222-3333-4444-555555555555", "B1", "", "", "60", "", "", "", "", "", ""}
+        Using boxes As New MessageBoxes
+            OpenCompanyFile(file)
+            ' As the budget receiver does: one adapter with a command builder over the whole table.
+            Dim program As Reflection.Assembly = cnGlobal.GetType().Assembly
+            Dim adapter As Common.DbDataAdapter = Activator.CreateInstance(program.GetType("System.Data.OleDb.OleDbDataAdapter"), "SELECT * FROM BudgetActivity;", cnGlobal)
+            Activator.CreateInstance(program.GetType("System.Data.OleDb.OleDbCommandBuilder"), adapter)
+            Dim ds As New DataSet
+            adapter.Fill(ds, "BudgetA")
+            For j As Integer = 0 To UBound(data) Step 11
+                Dim found() As DataRow = ds.Tables("BudgetA").Select("BAID='" & data(j) & "'")
+                gf_AddOrModifyBudgetActivity(If(found.Length > 0, "MODIFY", "ADD"), ds, adapter, data, data(j), j)
+            Next
+            Assert.Empty(boxes.Texts)
+        End Using
+        Assert.Equal("11111111-2222-3333-4444-555555555555|E1|Design|60.0|10.0" & vbLf & _
+                     "aaaaaaaa-bbbb-cccc-dddd-eeeeeeeeeeee|E2|Drafting|40.0|5.0", _
+                     RunSql(file, "SELECT BAID, EmployeeID, BADescription, BARate, BAHours FROM BudgetActivity ORDER BY BAID;"))
+    End Sub
+
+    <Fact>
+    Public Sub MissingWebUsersTableIsCreated()
+        Dim file As String = MakeCompanyFile("DROP TABLE WebUsers;")
+        Using boxes As New MessageBoxes
+            OpenCompanyFile(file)
+            Assert.Equal(CShort(-2), gf_CheckWebUserTable(New ListBox, New ListBox))
+            Assert.Empty(boxes.Texts)
+        End Using
+        Assert.Contains("Misc2", RunSql(file, "SELECT sql FROM sqlite_master WHERE name = 'WebUsers';"))
+    End Sub
 End Class
