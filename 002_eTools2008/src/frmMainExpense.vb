@@ -213,14 +213,14 @@ Public Class frmMainExpense
                 Txt_Subj.Enabled = False
                 chkSaveEmailAddress.Enabled = False
                 cmdSend.Text = "&Save"
-                cmdSend.Image = Image.FromFile(AppPath & "\Misc\save.gif")
+                cmdSend.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "save.gif"))
             Else
                 txt_To.Enabled = True
                 Txt_From.Enabled = True
                 Txt_Subj.Enabled = True
                 chkSaveEmailAddress.Enabled = True
                 cmdSend.Text = "&Send"
-                cmdSend.Image = Image.FromFile(AppPath & "\Misc\email.gif")
+                cmdSend.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "email.gif"))
             End If
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")

@@ -865,14 +865,14 @@ Partial Public Class frmMaintime
                 Txt_Subj.Enabled = False
                 chkSaveEmailAddress.Enabled = False
                 cmdSend.Text = "&Save"
-                cmdSend.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\save.gif")
+                cmdSend.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "save.gif"))
             Else
                 txt_To.Enabled = True
                 Txt_From.Enabled = True
                 Txt_Subj.Enabled = True
                 chkSaveEmailAddress.Enabled = True
                 cmdSend.Text = "&Send"
-                cmdSend.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\email.gif")
+                cmdSend.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "email.gif"))
             End If
             Application.DoEvents()
 

@@ -112,14 +112,14 @@ Partial Public Class frmMainUpdate
                 ' The image is loaded from the Misc folder under AppPath on every click. If the
                 ' file is absent, an exception goes to gp_ExceptionHandler and the remaining
                 ' controls keep their state.
-                cmdSend.Image = Image.FromFile(AppPath & "\Misc\save.gif")
+                cmdSend.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "save.gif"))
 			Else
 				txt_To.Enabled = True
 				Txt_From.Enabled = True
 				Txt_Subj.Enabled = True
 				chkSaveEmailAddress.Enabled = True
                 cmdSend.Text = "&Send"
-                cmdSend.Image = Image.FromFile(AppPath & "\Misc\email.gif")
+                cmdSend.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "email.gif"))
 			End If
 			' Lets the disabled controls and the new button image repaint before the handler
 			' returns.

@@ -139,7 +139,7 @@ Partial Public Class frmeToolsReceive
                             ' drives the progress bar and the "Record n of total" label.
                             iErrorLineCount = iErrorLineCount + 1
 
-                        ElseIf gf_CleanString(vRecords(i + 27)) < 0 AndAlso MessageBox.Show("Data has a negative Time Entry(s).", "eTools 2008", MessageBoxButtons.YesNo) = DialogResult.No Then 'Check the hours 
+                        ElseIf Val(vRecords(i + 27)) < 0 AndAlso MessageBox.Show("Data has a negative Time Entry(s).", "eTools 2008", MessageBoxButtons.YesNo) = DialogResult.No Then 'Check the hours 
 
                             ' For a negative aHours value, answering No skips the record.
                             ' Answering Yes falls through to the import in the Else branch.

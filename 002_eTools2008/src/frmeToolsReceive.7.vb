@@ -66,6 +66,14 @@ Partial Public Class frmeToolsReceive
                     ' records. A trailing tab adds one empty element to the count.
                     STotal_Records = MyDataArrayS.Length / 3
                 End If
+                ' The rows are keyed by ModuleID and EmployeeID and follow the Security rule.
+                fb_receiveSec = fp_ReceiveRecords(fmProgress, MyDataArrayS, New String() {"ModuleID", "EmployeeID", "Settings"}, "SecurityTable", OleDbDataAdapter_Sec, dsSecurity, "Security", STotal_Records, OptSecurityNO, OptSecurityO, OptSecurityABO, _
+                    Nothing, Function(i) "ModuleID=" & Val(MyDataArrayS(i)) & " AND EmployeeID='" & MyDataArrayS(i + 1).Trim.Replace("'", "''") & "'")
+                MyDataArrayS = Nothing
+                If fb_receiveSec = False Then
+                    MessageBox.Show("The receive process is stopped!" & vbNewLine & "An error was encountered while receiving Security data.", "BillQuick eTools 2008", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Exit Sub
+                End If
             End If
 
             'EmployeeEVA

@@ -53,7 +53,11 @@ Module mdlGDecl
 	Public gs_CoName As String
 	
 	Public Declare Function SetUnhandledExceptionFilter Lib "kernel32" (ByVal lpTopLevelExceptionFilter As Long) As Long
-	Public Declare Function CopyFile Lib "kernel32"  Alias "CopyFileA"(ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal bFailIfExists As Long) As Long
+	'CopyFile as kernel32 gives it (non-zero once copied), over IO.File.Copy, which works on every platform
+	Public Function CopyFile(ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal bFailIfExists As Long) As Long
+		IO.File.Copy(lpExistingFileName, lpNewFileName, bFailIfExists = 0)
+		Return 1
+	End Function
 	
 	Public Structure AC
 		<VBFixedString(31)> Public ActivityID As String

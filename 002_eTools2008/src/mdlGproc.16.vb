@@ -380,6 +380,7 @@ L5:
 
                     cnGlobal.Close()
                     Call gf_checkversion2(gs_DBDir, "")
+                    gp_GetCompanyInfo() 'the old file's company name again, not the refused one's
                     saverecent = gs_DBDir
                     gs_TempDBDir = gs_DBDir
                 Else

@@ -57,7 +57,8 @@ Namespace Infragistics.Win.UltraWinGrid
             End Set
         End Property
 
-        ' A new table gets a new layout (one column per table column) and InitializeLayout.
+        ' A new table gets a new layout (one column per table column) and InitializeLayout;
+        ' Nothing unbinds the list.
         Public Property DataSource As Object
             Get
                 Return mDataSource
@@ -65,6 +66,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Set(ByVal value As Object)
                 CloseList()
                 mDataSource = value
+                If value Is Nothing Then mView = Nothing : Exit Property
                 mView = New DataView(CType(value, DataTable))
                 Dim band As New UltraGridBand
                 For Each col As DataColumn In mView.Table.Columns

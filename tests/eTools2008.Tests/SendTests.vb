@@ -11,6 +11,8 @@ Public Class SendTests
     Implements IClassFixture(Of SmtpServer)
 
     Private ReadOnly smtp As SmtpServer
+    ' The IDs of the rows made: G & "1", G & "2", ...
+    Private Const G As String = "00000000-0000-0000-0000-00000000000"
 
     Public Sub New(ByVal server As SmtpServer)
         smtp = server
@@ -21,69 +23,37 @@ Public Class SendTests
         Dim file As String = MakeCompanyFile( _
             "INSERT INTO Project (ProjectID, ClientID) VALUES ('P1', 'C1');" & _
             "INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, ActivityID, TEHours, TEDescription, TEDate, TEBill, TEBillRate, TEMemo, TEFlag2) VALUES " & _
-            "('00000000-0000-0000-0000-000000000001', 'E1', 'P1', 'A1', 2.5, 'Design', '2008-03-02 00:00:00', -1, 80, 'Memo one', -1), " & _
-            "('00000000-0000-0000-0000-000000000002', 'E2', 'P1', 'A2', 1, 'Review', '2008-03-01 00:00:00', 0, NULL, NULL, 0);" & _
-            "INSERT INTO TimeEntry (TEID, EmployeeID, TEDate, TransactionID) VALUES ('00000000-0000-0000-0000-000000000003', 'E1', '2008-03-03 00:00:00', 'T1');")
-        Using boxes As New MessageBoxes
-            OpenNavigator(file)
-            ClickMenu("mnuSendTE")
-            Dim form As frmMaintime = frmMaintime.DefInstance
-            form.cmdRefresh.PerformClick()
-            ' An entry already billed (with a TransactionID) is never sent.
-            Assert.Equal(" Selected Records = 2", form.Label10.Text)
-            Assert.True(form.cmdSend.Enabled And form.cmdView.Enabled)
-            form.cmdView.PerformClick()
-            Assert.Equal(2, CType(frmViewGrid.DefInstance.Grid_data.DataSource, DataTable).Rows.Count)
-
-            Dim fields() As String = OneLine(SaveLater(form.chkSkipEmail, form.cmdSend, ".te"))
-            Assert.Equal(New String() {"eTime", "2", "File Sent Using eTools Version " & gs_Version}, fields.Take(3))
-            Assert.Equal(New String() {"Using data from: " & gs_DBName, "Date range = All ", "END OF HEADER DATA", "<TE>"}, fields.Skip(4).Take(4))
-            ' 38 fields a row in date order: TEID, EmployeeID, ProjectID, ActivityID, TEHours,
-            ' TEDescription, TEDate, TEBill, TEBillRate, TEBillStatus, TEMemo, ..., TEFlag2 at 19,
-            ' ..., the project's client at 37.
-            Assert.Equal(New String() {"00000000-0000-0000-0000-000000000002", "E2", "P1", "A2", "1", "Review", CStr(#3/1/2008#), "False", ""}, fields.Skip(8).Take(9))
-            Assert.Equal(New String() {"00000000-0000-0000-0000-000000000001", "E1", "P1", "A1", "2.5", "Design", CStr(#3/2/2008#), "True", "80", "", "Memo one"}, fields.Skip(46).Take(11))
-            Assert.Equal(New String() {"False", "True", "C1"}, {fields(8 + 19), fields(46 + 19), fields(46 + 37)})
-            Assert.Equal(New String() {"<TE/>"}, fields.Skip(84))
-
-            ' The mailed file is the same but for its send time.
-            Assert.Equal(fields.Skip(4), OneLine(MailNow(form.chkSkipEmail, form.Txt_From, form.txt_To, form.cmdSend, ".te")).Skip(4))
-            Assert.Equal(New String() {"Message", "Email Send Status"}, Captions(boxes))
-            form.cmdclose.PerformClick()
-        End Using
+            "('" & G & "1', 'E1', 'P1', 'A1', 2.5, 'Design', '2008-03-02 00:00:00', -1, 80, 'Memo one', -1), " & _
+            "('" & G & "2', 'E2', 'P1', 'A2', 1, 'Review', '2008-03-01 00:00:00', 0, NULL, NULL, 0);" & _
+            "INSERT INTO TimeEntry (TEID, EmployeeID, TEDate, TransactionID) VALUES ('" & G & "3', 'E1', '2008-03-03 00:00:00', 'T1');")
+        ' An entry already billed (with a TransactionID) is never sent.
+        Dim fields() As String = SaveAndMail(file, "mnuSendTE", "TEID", "eTime", ".te")
+        ' 38 fields a row in date order: TEID, EmployeeID, ProjectID, ActivityID, TEHours,
+        ' TEDescription, TEDate, TEBill, TEBillRate, TEBillStatus, TEMemo, ..., TEFlag2 at 19, ...,
+        ' the project's client at 37.
+        Assert.Equal(New String() {"<TE>", G & "2", "E2", "P1", "A2", "1", "Review", CStr(#3/1/2008#), "False", ""}, fields.Skip(7).Take(10))
+        Assert.Equal(New String() {G & "1", "E1", "P1", "A1", "2.5", "Design", CStr(#3/2/2008#), "True", "80", "", "Memo one"}, fields.Skip(46).Take(11))
+        Assert.Equal(New String() {"False", "True", "C1", "<TE/>"}, {fields(8 + 19), fields(46 + 19), fields(46 + 37), fields(84)})
+        Assert.Equal(85, fields.Length)
+        frmMaintime.DefInstance.cmdclose.PerformClick()
     End Sub
 
     <Fact>
     Public Sub ExpensesAreSavedAndMailed()
         Dim file As String = MakeCompanyFile( _
             "INSERT INTO ExpenseLog (ELID, EmployeeID, ProjectID, ExpID, ELDescription, ELCost, ELMarkup, ELBillable, ELChgAmt, ELDate, ELUnits, Reimbursable) VALUES " & _
-            "('00000000-0000-0000-0000-000000000001', 'E1', 'P1', 'X1', 'Taxi', 12.5, 10, -1, 27.5, '2008-03-02 00:00:00', 2, -1), " & _
-            "('00000000-0000-0000-0000-000000000002', 'E2', 'P1', 'X2', 'Hotel', 90, 0, 0, 90, '2008-03-01 00:00:00', 1, 0);" & _
-            "INSERT INTO ExpenseLog (ELID, EmployeeID, ELDate, TransactionID) VALUES ('00000000-0000-0000-0000-000000000003', 'E1', '2008-03-03 00:00:00', 'T1');")
-        Using boxes As New MessageBoxes
-            OpenNavigator(file)
-            ClickMenu("mnuSendEE")
-            Dim form As frmMainExpense = frmMainExpense.DefInstance
-            form.cmdRefresh.PerformClick()
-            Assert.Equal(" Selected Records = 2", form.Label10.Text)
-            Assert.True(form.cmdSend.Enabled And form.cmdView.Enabled)
-            form.cmdView.PerformClick()
-            Assert.Equal(2, CType(frmViewGrid.DefInstance.Grid_data.DataSource, DataTable).Rows.Count)
-
-            Dim fields() As String = OneLine(SaveLater(form.chkSkipEmail, form.cmdSend, ".el"))
-            Assert.Equal(New String() {"eExpense", "2", "File Sent Using eTools Version " & gs_Version}, fields.Take(3))
-            Assert.Equal(New String() {"Using data from: " & gs_DBName, "Date range = All ", "END OF HEADER DATA", "<EL>"}, fields.Skip(4).Take(4))
-            ' 33 fields a row in date order: ELID, EmployeeID, ProjectID, ExpID, ELDescription, ELCost,
-            ' ELMarkup, ELBillable, ELChgAmt, ELMemo, ELBilled, ELDate, TransactionID, ELUnits, ...,
-            ' Reimbursable at 24.
-            Assert.Equal(New String() {"00000000-0000-0000-0000-000000000002", "E2", "P1", "X2", "Hotel", "90", "0", "False", "90", "", "", CStr(#3/1/2008#), "", "1"}, fields.Skip(8).Take(14))
-            Assert.Equal(New String() {"00000000-0000-0000-0000-000000000001", "E1", "P1", "X1", "Taxi", "12.5", "10", "True", "27.5", "", "", CStr(#3/2/2008#), "", "2"}, fields.Skip(41).Take(14))
-            Assert.Equal(New String() {"False", "True"}, {fields(8 + 24), fields(41 + 24)})
-            Assert.Equal(New String() {"<EL/>"}, fields.Skip(74))
-
-            Assert.Equal(fields.Skip(4), OneLine(MailNow(form.chkSkipEmail, form.Txt_From, form.txt_To, form.cmdSend, ".el")).Skip(4))
-            Assert.Equal(New String() {"Message", "Email Send Status"}, Captions(boxes))
-        End Using
+            "('" & G & "1', 'E1', 'P1', 'X1', 'Taxi', 12.5, 10, -1, 27.5, '2008-03-02 00:00:00', 2, -1), " & _
+            "('" & G & "2', 'E2', 'P1', 'X2', 'Hotel', 90, 0, 0, 90, '2008-03-01 00:00:00', 1, 0);" & _
+            "INSERT INTO ExpenseLog (ELID, EmployeeID, ELDate, TransactionID) VALUES ('" & G & "3', 'E1', '2008-03-03 00:00:00', 'T1');")
+        ' Mailed, the screen closes itself.
+        Dim fields() As String = SaveAndMail(file, "mnuSendEE", "ELID", "eExpense", ".el")
+        ' 33 fields a row in date order: ELID, EmployeeID, ProjectID, ExpID, ELDescription, ELCost,
+        ' ELMarkup, ELBillable, ELChgAmt, ELMemo, ELBilled, ELDate, TransactionID, ELUnits, ...,
+        ' Reimbursable at 24.
+        Assert.Equal(New String() {"<EL>", G & "2", "E2", "P1", "X2", "Hotel", "90", "0", "False", "90", "", "", CStr(#3/1/2008#), "", "1"}, fields.Skip(7).Take(15))
+        Assert.Equal(New String() {G & "1", "E1", "P1", "X1", "Taxi", "12.5", "10", "True", "27.5", "", "", CStr(#3/2/2008#), "", "2"}, fields.Skip(41).Take(14))
+        Assert.Equal(New String() {"False", "True", "<EL/>"}, {fields(8 + 24), fields(41 + 24), fields(74)})
+        Assert.Equal(75, fields.Length)
     End Sub
 
     <Fact>
@@ -94,10 +64,10 @@ Public Class SendTests
             "INSERT INTO Client (ClientID, ClientCompany) VALUES ('C1', 'Acme');" & _
             "INSERT INTO ClientContact (CliConID, ClientID, CliConLName) VALUES ('CC1', 'C1', 'Day');" & _
             "INSERT INTO Project (ProjectID, ClientID, ProjectStatus) VALUES ('P1', 'C1', 'Active');" & _
-            "INSERT INTO ProjectControl (ProjectControlID, ProjectID, ControlType, ControlID) VALUES ('00000000-0000-0000-0000-000000000001', 'P1', 2, 'A1');" & _
+            "INSERT INTO ProjectControl (ProjectControlID, ProjectID, ControlType, ControlID) VALUES ('" & G & "1', 'P1', 2, 'A1');" & _
             "INSERT INTO Activity (ActivityID, ActivityDescription, ActivityBillable) VALUES ('A1', 'Design', -1);" & _
             "INSERT INTO Expense (ExpID, ExpDescription, ExpBillable) VALUES ('X1', 'Taxi', -1);" & _
-            "INSERT INTO TermsTable (TermID, Name) VALUES ('00000000-0000-0000-0000-000000000002', 'Net 30');")
+            "INSERT INTO TermsTable (TermID, Name) VALUES ('" & G & "2', 'Net 30');")
         Using boxes As New MessageBoxes
             OpenNavigator(file)
             ClickMenu("mnuSendEmployees")
@@ -107,22 +77,92 @@ Public Class SendTests
                 form.UltraTabControl1.Tabs(tab).Selected = True
                 form.cmdRefresh.PerformClick()
             Next
-            Assert.Equal(New String() {" Selected Records = 1", " Selected Records = 1", " Selected Records = 1", " Selected Records = 1", " Selected Records = 1", " Selected Records = 1", " Selected Records = 1"}, _
-                         {form.lblempven.Text, form.lblClient.Text, form.LblProject.Text, form.lblProjctn.Text, form.LblActivity.Text, form.LblExpense.Text, form.lblTerms.Text})
+            Assert.Equal(Enumerable.Repeat(" Selected Records = 1", 7), {form.lblempven.Text, form.lblClient.Text, form.LblProject.Text, form.lblProjctn.Text, form.LblActivity.Text, form.LblExpense.Text, form.lblTerms.Text})
             Assert.True(form.cmdSend.Enabled And form.cmdView.Enabled)
 
-            Dim lines() As String = SaveLater(form.chkSkipEmail, form.cmdSend, ".ot")
+            Dim lines() As String = SaveLater(form, ".ot")
             Assert.Equal(New String() {"eUpdate", "1", "File Sent Using eTools Version " & gs_Version}, lines(0).Split(CChar(vbTab)).Take(3))
             Assert.Equal(New String() {"Using data from: " & gs_DBName, "", "END OF HEADER DATA"}, lines(0).Split(CChar(vbTab)).Skip(4))
             ' A line a section in the sender's order: its tag, the row (its ID first), the closing tag.
             Assert.Equal(New String() {"<EV> E1 53", "<S> 3 3", "<C> C1 34", "<P> P1 59", "<A> A1 17", "<E> X1 17", _
-                                       "<PC> 00000000-0000-0000-0000-000000000001 4", "<TER> 00000000-0000-0000-0000-000000000002 3"}, Sections(lines))
+                                       "<PC> " & G & "1 4", "<TER> " & G & "2 3"}, Sections(lines))
 
             ' Sending clears the project counts, so the project tab is counted again first.
             form.UltraTabControl1.Tabs("Project List").Selected = True
             form.cmdRefresh.PerformClick()
-            Assert.Equal(lines.Skip(1), MailNow(form.chkSkipEmail, form.Txt_From, form.txt_To, form.cmdSend, ".ot").Skip(1))
+            Assert.Equal(lines.Skip(1), MailNow(form, ".ot").Skip(1))
             Assert.Equal(New String() {"Message", "Email Send Status"}, Captions(boxes))
+            form.cmdclose.PerformClick()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TimeAndExpenseFiltersLeaveOutRows()
+        Dim rows As String = "('" & G & "1', 'E1', 'P1', 'A1', '2008-03-02 00:00:00', -1, 0), " & _
+            "('" & G & "2', 'E1', 'P1', 'A1', '2008-03-10 00:00:00', -1, -1), " & _
+            "('" & G & "3', 'E1', 'P1', 'A1', '2008-03-11 00:00:00', -1, -1), " & _
+            "('" & G & "4', 'E1', 'P1', 'A1', '2008-03-05 00:00:00', 0, -1), " & _
+            "('" & G & "5', 'E10', 'P1', 'A1', '2008-03-05 00:00:00', -1, -1), " & _
+            "('" & G & "6', 'E1', 'P2', 'A1', '2008-03-05 00:00:00', -1, -1), " & _
+            "('" & G & "7', 'E1', 'P1', 'A2', '2008-03-05 00:00:00', -1, -1);"
+        Dim file As String = MakeCompanyFile( _
+            "INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, ActivityID, TEDate, TEBill, TEFlag1) VALUES " & rows & _
+            "INSERT INTO ExpenseLog (ELID, EmployeeID, ProjectID, ExpID, ELDate, ELBillable, ELFlag1) VALUES " & rows)
+        Using boxes As New MessageBoxes
+            OpenNavigator(file)
+            ' From 3/2 to 3/10 (both ends in), employee, project and activity (expense) E1, P1, A1
+            ' alone, billable: 1 and 2 are left; flag 1 as well leaves 2.
+            For Each screen As String In {"mnuSendTE TEID Activity", "mnuSendEE ELID Expense"}
+                Dim part() As String = screen.Split(" "c)
+                ClickMenu(part(0))
+                Dim form As Form = If(part(1) = "TEID", CType(frmMaintime.DefInstance, Form), frmMainExpense.DefInstance)
+                Ctl(form, "optFromDate").Checked = True : Ctl(form, "cmbDate1").Value = #3/2/2008# : Ctl(form, "cmbDate2").Value = #3/10/2008#
+                For Each range As String In {"Emp E1", "Proj P1", part(2) & " A1"}
+                    Dim r() As String = range.Split(" "c)
+                    Ctl(form, "optFrom" & r(0)).Checked = True : Ctl(form, "cmb" & r(0) & "1").Text = r(1) : Ctl(form, "cmb" & r(0) & "2").Text = r(1)
+                Next
+                Ctl(form, "chkBillable").Checked = True
+                Assert.Equal(New String() {"1", "2"}, Viewed(form, part(1)))
+                Ctl(form, "chkFlag1").Checked = True
+                Assert.Equal(New String() {"2"}, Viewed(form, part(1)))
+                Ctl(form, "cmdclose").PerformClick()
+            Next
+            Assert.Empty(boxes.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OtherDataRulesLeaveOutRows()
+        Dim file As String = MakeCompanyFile( _
+            "INSERT INTO Employee (EmployeeID, IsSub) VALUES ('E1', 0), ('V1', -1), ('V2', -1);" & _
+            "INSERT INTO Client (ClientID) VALUES ('C1'), ('C2'), ('C3'), ('C4');" & _
+            "INSERT INTO Activity (ActivityID, ActivityBillable) VALUES ('A1', -1), ('A2', 0);" & _
+            "INSERT INTO Expense (ExpID) VALUES ('X1');")
+        Using boxes As New MessageBoxes
+            OpenNavigator(file)
+            ' Vendors only, from V2; billable activities; expenses counted, then set to "Do not send";
+            ' clients counted, then C2 to C3 picked: the file follows the screen.
+            ClickMenu("mnuSendVendors")
+            Dim form As frmMainUpdate = frmMainUpdate.DefInstance
+            form.OptFromEmployee.Checked = True : form.cmbemployee1.Text = "V2" : form.cmbemployee2.Text = "V9"
+            form.cmdRefresh.PerformClick()
+            form.UltraTabControl1.Tabs("Activity Codes").Selected = True
+            form.OptActivityB.Checked = True
+            form.cmdRefresh.PerformClick()
+            form.UltraTabControl1.Tabs("Expense Codes").Selected = True
+            form.cmdRefresh.PerformClick()
+            Assert.Equal(" Selected Records = 1", form.LblExpense.Text)
+            ClickBox(form.ChkExpense)
+            form.UltraTabControl1.Tabs("Client List").Selected = True
+            form.cmdRefresh.PerformClick()
+            Assert.Equal(" Selected Records = 4", form.lblClient.Text)
+            Pick(form.cmbclient1, "C2")
+            Pick(form.cmbclient2, "C3")
+
+            Dim lines() As String = SaveLater(form, ".ot")
+            Assert.Equal(New String() {"<EV> V2 53", "<C> C2 68", "<A> A1 17"}, Sections(lines))
+            Assert.Equal("C3", lines(2).Split(CChar(vbTab))(2 + 34))
+            Assert.Equal(New String() {"Message"}, Captions(boxes))
             form.cmdclose.PerformClick()
         End Using
     End Sub
@@ -139,33 +179,55 @@ Public Class SendTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Clicks the navigator's menu item with the tool key.</summary>
+    ''' <summary>
+    ''' Opens the time or expense screen from the menu on the file; Refresh and View find rows 2
+    ''' and 1; Email Later saves the file, Send mails the same file but for its send time. Returns
+    ''' the saved file's fields, having checked its header.
+    ''' </summary>
+    Private Function SaveAndMail(ByVal file As String, ByVal menu As String, ByVal id As String, ByVal tag As String, ByVal ext As String) As String()
+        Using boxes As New MessageBoxes
+            OpenNavigator(file)
+            ClickMenu(menu)
+            Dim form As Form = If(ext = ".te", CType(frmMaintime.DefInstance, Form), frmMainExpense.DefInstance)
+            Assert.Equal(New String() {"2", "1"}, Viewed(form, id))
+            Assert.Equal(" Selected Records = 2", Ctl(form, "Label10").Text)
+            Dim fields() As String = OneLine(SaveLater(form, ext))
+            Assert.Equal(New String() {tag, "2", "File Sent Using eTools Version " & gs_Version, "Using data from: " & gs_DBName, "Date range = All ", "END OF HEADER DATA"}, _
+                         fields.Take(7).Where(Function(f, i) i <> 3))
+            Assert.Equal(fields.Skip(4), OneLine(MailNow(form, ext)).Skip(4))
+            Assert.Equal(New String() {"Message", "Email Send Status"}, Captions(boxes))
+            Return fields
+        End Using
+    End Function
+
+    ''' <summary>Picks the navigator's menu item with the tool key, as its ToolClick does.</summary>
     Private Sub ClickMenu(ByVal key As String)
-        Dim item As ToolStripMenuItem = FindItem(frmNavigator.DefInstance, key)
-        Assert.NotNull(item)
-        item.PerformClick()
+        Dim nav As frmNavigator = frmNavigator.DefInstance
+        GetType(frmNavigator).GetMethod("UltraToolbarsManager1_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(nav, _
+            {nav.UltraToolbarsManager1, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(nav.UltraToolbarsManager1.Tools(key))})
         Application.DoEvents()
     End Sub
 
-    Private Function FindItem(ByVal parent As Control, ByVal key As String) As ToolStripMenuItem
-        For Each c As Control In parent.Controls
-            Dim strip As MenuStrip = TryCast(c, MenuStrip)
-            Dim found As ToolStripMenuItem = If(strip Is Nothing, FindItem(c, key), FindItem(strip.Items, key))
-            If found IsNot Nothing Then Return found
-        Next
-        Return Nothing
+    ''' <summary>
+    ''' Clicks Refresh, then View; returns the last digit of the ID of each row the view shows.
+    ''' </summary>
+    Private Function Viewed(ByVal form As Form, ByVal id As String) As String()
+        Ctl(form, "cmdRefresh").PerformClick()
+        Ctl(form, "cmdView").PerformClick()
+        Dim table As DataTable = CType(frmViewGrid.DefInstance.Grid_data.DataSource, DataTable)
+        Return table.Rows.Cast(Of DataRow)().Select(Function(r) r(id).ToString().Substring(35)).ToArray()
     End Function
 
-    Private Function FindItem(ByVal items As ToolStripItemCollection, ByVal key As String) As ToolStripMenuItem
-        For Each item As ToolStripItem In items
-            Dim menu As ToolStripMenuItem = TryCast(item, ToolStripMenuItem)
-            If menu Is Nothing Then Continue For
-            Dim tool As Infragistics.Win.UltraWinToolbars.ToolBase = TryCast(menu.Tag, Infragistics.Win.UltraWinToolbars.ToolBase)
-            If tool IsNot Nothing AndAlso tool.Key = key Then Return menu
-            Dim found As ToolStripMenuItem = FindItem(menu.DropDownItems, key)
-            If found IsNot Nothing Then Return found
-        Next
-        Return Nothing
+    ''' <summary>Picks the row with the text from the combo's list.</summary>
+    Private Sub Pick(ByVal combo As Infragistics.Win.UltraWinGrid.UltraCombo, ByVal text As String)
+        combo.Text = text
+        combo.PerformAction(Infragistics.Win.UltraWinGrid.UltraComboAction.Dropdown)
+        combo.PerformAction(Infragistics.Win.UltraWinGrid.UltraComboAction.CloseDropdown)
+    End Sub
+
+    ''' <summary>The form's control of that name, for the steps the three screens share.</summary>
+    Private Function Ctl(ByVal form As Form, ByVal name As String) As Object
+        Return form.Controls.Find(name, True)(0)
     End Function
 
     ''' <summary>A click on a check box: it toggles and raises Click.</summary>
@@ -177,18 +239,18 @@ Public Class SendTests
     ''' Ticks Email Later and clicks Save, choosing a new folder in the folder dialog; returns the
     ''' lines of the one file saved there.
     ''' </summary>
-    Private Function SaveLater(ByVal later As CheckBox, ByVal send As Button, ByVal ext As String) As String()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "etools-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        ClickBox(later)
-        Assert.Equal("&Save", send.Text)
+    Private Function SaveLater(ByVal form As Form, ByVal ext As String) As String()
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "etools-" & Guid.NewGuid().ToString("N"))).FullName
+        ClickBox(Ctl(form, "chkSkipEmail"))
+        Assert.Equal("&Save", Ctl(form, "cmdSend").Text)
         Using New FolderAnswer(folder)
-            send.PerformClick()
+            Ctl(form, "cmdSend").PerformClick()
         End Using
-        Dim files() As String = Directory.GetFiles(folder)
-        Assert.Single(files)
-        Assert.EndsWith(ext, files(0))
-        Return IO.File.ReadAllLines(files(0))
+        Dim file As String = Assert.Single(Directory.GetFiles(folder))
+        Assert.EndsWith(ext, file)
+        Dim lines() As String = IO.File.ReadAllLines(file)
+        Directory.Delete(folder, True)
+        Return lines
     End Function
 
     ''' <summary>The tab-separated fields of a file of one line.</summary>
@@ -215,13 +277,13 @@ Public Class SendTests
     ''' Unticks Email Later and clicks Send; returns the lines of the file attached to the one mail
     ''' the SMTP server received.
     ''' </summary>
-    Private Function MailNow(ByVal later As CheckBox, ByVal from As TextBox, ByVal toBox As TextBox, ByVal send As Button, ByVal ext As String) As String()
-        ClickBox(later)
-        from.Text = "office@example.com"
-        toBox.Text = "field@example.com"
+    Private Function MailNow(ByVal form As Form, ByVal ext As String) As String()
+        ClickBox(Ctl(form, "chkSkipEmail"))
+        Ctl(form, "Txt_From").Text = "office@example.com"
+        Ctl(form, "txt_To").Text = "field@example.com"
         smtp.Configure()
         Dim before As Integer = Directory.GetFiles(AppPath, "*" & ext).Length
-        send.PerformClick()
+        Ctl(form, "cmdSend").PerformClick()
         ' The file is written beside the program, mailed, and deleted.
         Assert.Equal(before, Directory.GetFiles(AppPath, "*" & ext).Length)
         Return smtp.OnlyAttachment(ext).Split({vbCrLf, vbLf}, StringSplitOptions.None)
