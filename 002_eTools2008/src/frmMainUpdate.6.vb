@@ -68,6 +68,7 @@ Partial Public Class frmMainUpdate
 				' throws, the remaining saves and the dirty-flag resets are skipped, and the
 				' Finally block still runs. Only the time part is dropped before MakeUSDATE
 				' formats the date.
+				gf_SaveRegSetting(gs_BQKey, Me.Name & "\EmployeeVendor", "cmbDateEmployee1", MakeUSDATE(cmbDateEmployee1.Value.Date))
 				gf_SaveRegSetting(gs_BQKey, Me.Name & "\EmployeeVendor", "cmbDateEmployee2", MakeUSDATE(cmbDateEmployee2.Value.Date))
 				gf_SaveRegSetting(gs_BQKey, Me.Name & "\Client", "ChkClient", CStr(ChkClient.Checked))
 				gf_SaveRegSetting(gs_BQKey, Me.Name & "\Client", "ChkClientAddress", CStr(ChkClientAddress.Checked))

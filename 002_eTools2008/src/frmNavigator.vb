@@ -540,6 +540,7 @@ Public Class frmNavigator
             Exit Sub
         End If
 
+        gb_frmreceiveLoad = False
         gi_TimerinProgress = False
 
         On Error Resume Next

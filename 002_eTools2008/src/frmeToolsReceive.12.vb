@@ -405,6 +405,22 @@ Partial Public Class frmeToolsReceive
 
 #End Region
 
+#Region " Rules tab "
+
+    ''' <summary>
+    ''' The conditions for a duplicate entry are open only while duplicates are not skipped, as the
+    ''' load sets them.
+    ''' </summary>
+    Private Sub chkTEDupe_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkTEDupe.CheckedChanged
+        DupeTEUncheck.Enabled = Not chkTEDupe.Checked
+    End Sub
+
+    Private Sub chkELDupe_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkELDupe.CheckedChanged
+        DupeEEUncheck.Enabled = Not chkELDupe.Checked
+    End Sub
+
+#End Region
+
 #Region " Custom labels "
 
     ''' <summary>

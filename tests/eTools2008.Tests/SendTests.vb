@@ -91,8 +91,8 @@ Public Class SendTests
             form.UltraTabControl1.Tabs("Project List").Selected = True
             form.cmdRefresh.PerformClick()
             Assert.Equal(lines.Skip(1), MailNow(form, ".ot").Skip(1))
-            Assert.Equal(New String() {"Message", "Email Send Status"}, Captions(boxes))
             form.cmdclose.PerformClick()
+            Assert.Equal(New String() {"Message", "Email Send Status"}, Captions(boxes))
         End Using
     End Sub
 
@@ -162,8 +162,8 @@ Public Class SendTests
             Dim lines() As String = SaveLater(form, ".ot")
             Assert.Equal(New String() {"<EV> V2 53", "<C> C2 68", "<A> A1 17"}, Sections(lines))
             Assert.Equal("C3", lines(2).Split(CChar(vbTab))(2 + 34))
-            Assert.Equal(New String() {"Message"}, Captions(boxes))
             form.cmdclose.PerformClick()
+            Assert.Equal(New String() {"Message"}, Captions(boxes))
         End Using
     End Sub
 
