@@ -44,7 +44,7 @@ Partial Public Class frmEmailSettings
 
             fp_EnablePickupDir()
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         End Try
     End Sub
 
@@ -76,17 +76,6 @@ Partial Public Class frmEmailSettings
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
-            ' The send code converts the ports with CInt, so only whole numbers are stored.
-            If txtSMTPPort.Text.Trim <> "" And Not IsNumeric(txtSMTPPort.Text.Trim) Then
-                MessageBox.Show("The SMTP server port must be a number.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                txtSMTPPort.Focus()
-                Exit Sub
-            End If
-            If txtPopPort.Text.Trim <> "" And Not IsNumeric(txtPopPort.Text.Trim) Then
-                MessageBox.Show("The POP3 server port must be a number.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                txtPopPort.Focus()
-                Exit Sub
-            End If
             If TxtEmailFrom.Text.Trim <> "" Then
                 If Not gf_ValidateEmailAddress(TxtEmailFrom.Text.Trim) Then
                     MessageBox.Show("E-mail address must be in valid e-mail address format." & vbCrLf & "For example 'someone@example.com'", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -117,7 +106,7 @@ Partial Public Class frmEmailSettings
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         End Try
     End Sub
 

@@ -10,20 +10,14 @@ Partial Public Class frmPassword
     Inherits System.Windows.Forms.Form
 
     Private Shared m_vb6FormDefInstance As frmPassword
-    Private Shared m_InitializingDefInstance As Boolean
 
-    Public Shared Property DefInstance() As frmPassword
+    Public Shared ReadOnly Property DefInstance() As frmPassword
         Get
             If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
-                m_InitializingDefInstance = True
                 m_vb6FormDefInstance = New frmPassword()
-                m_InitializingDefInstance = False
             End If
             DefInstance = m_vb6FormDefInstance
         End Get
-        Set(ByVal Value As frmPassword)
-            m_vb6FormDefInstance = Value
-        End Set
     End Property
 
     Public Sub New()
@@ -83,7 +77,7 @@ Partial Public Class frmPassword
             gi_PassswordCancel = 0
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         End Try
     End Sub
 

@@ -75,7 +75,7 @@ Partial Public Class frmSSDB
             chkUseWinAuth.Checked = (gf_GetfromReg("Software\BRINOMEX\" & gs_BQKey, "UseWinAuth") <> "0")
             populate = False
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         End Try
     End Sub
 

@@ -29,7 +29,7 @@ Partial Public Class frmUpdate
                 Process.Start(CStr(lblLink.Tag))
             End If
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         End Try
     End Sub
 

@@ -17,7 +17,6 @@ End Enum
 ''' </summary>
 Public Enum Demo
     IsNO_Demo = 0
-    IsDemo = 1
 End Enum
 
 Partial Module mdlGproc

@@ -21,7 +21,7 @@ Partial Module mdlGproc
             g_daTC.SelectCommand = New OleDbCommand("SELECT CurrencyID, Country FROM CurrencyMultiplier;", cnGlobal)
             g_daTC.Fill(g_dsTC, "CURRENCY")
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         End Try
     End Sub
 
@@ -164,7 +164,7 @@ SkipSQLFill:
             fb_DataOK = True
 
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
             fb_DataOK = False
         End Try
 
@@ -216,7 +216,7 @@ SkipSQLFill:
             fb_DataOK = True
 
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
             fb_DataOK = False
         End Try
 

@@ -45,7 +45,6 @@ Namespace Infragistics.Win.UltraWinExplorerBar
         Private Const ItemHeight As Integer = 44
 
         Private ReadOnly m_Groups As UltraExplorerBarGroupsCollection
-        Private ReadOnly m_ToolTip As New ToolTip
 
         Public Event ItemClick As ItemClickEventHandler
 
@@ -116,7 +115,6 @@ Namespace Infragistics.Win.UltraWinExplorerBar
                 If img IsNot Nothing AndAlso Not ImageSizeSmall.IsEmpty Then img = New Bitmap(img, ImageSizeSmall)
                 button.Image = img
             End If
-            m_ToolTip.SetToolTip(button, item.ToolTipText)
             AddHandler button.Click, AddressOf fp_ItemButtonClick
             item.m_Button = button
             Controls.Add(button)

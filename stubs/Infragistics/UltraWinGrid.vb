@@ -17,18 +17,15 @@ Namespace Infragistics.Win.UltraWinGrid
         [Default] = 0
         None = 1
         [Single] = 2
-        Extended = 3
     End Enum
 
     Public Enum AllowAddNew
         [Default] = 0
-        Yes = 1
         No = 2
     End Enum
 
     Public Enum CellClickAction
         [Default] = 0
-        Edit = 1
         RowSelect = 2
     End Enum
 

@@ -263,12 +263,6 @@ Namespace Infragistics.Win.UltraWinGrid
             CloseList()
         End Sub
 
-        ' The menu a toolbars manager gives the combo also shows on its edit box.
-        Protected Overrides Sub OnContextMenuStripChanged(ByVal e As EventArgs)
-            mTextbox.ContextMenuStrip = ContextMenuStrip
-            MyBase.OnContextMenuStripChanged(e)
-        End Sub
-
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             If disposing AndAlso mList IsNot Nothing Then mList.Dispose()
             MyBase.Dispose(disposing)
@@ -383,7 +377,6 @@ Namespace Infragistics.Win.UltraWinGrid
             Next
             Dim params As UIElementDrawParams
             params.Element = New RowUIElement
-            params.Graphics = g
             Dim filter As IUIElementDrawFilter = mCombo.DrawFilter
             Dim y As Integer = rh + 1
             Dim i As Integer = mScroll.Value
@@ -414,12 +407,6 @@ Namespace Infragistics.Win.UltraWinGrid
             If e.Button <> MouseButtons.Left Or e.Y <= RowHeight Then Exit Sub
             Dim i As Integer = mScroll.Value + (e.Y - RowHeight - 1) \ RowHeight
             If i < mCombo.View.Count Then mCombo.PickRow(mCombo.View(i).Row)
-        End Sub
-
-        Protected Overrides Sub OnMouseWheel(ByVal e As MouseEventArgs)
-            MyBase.OnMouseWheel(e)
-            Dim v As Integer = mScroll.Value - Math.Sign(e.Delta) * 3
-            mScroll.Value = Math.Max(0, Math.Min(v, Math.Max(0, mScroll.Maximum - mScroll.LargeChange + 1)))
         End Sub
 
         Private Sub mScroll_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles mScroll.ValueChanged

@@ -18,14 +18,11 @@ Namespace Infragistics.Win
     Public Enum UIElementBorderStyle
         [Default] = 0
         None = 1
-        Solid = 2
     End Enum
 
     Public Enum HAlign
         [Default] = 0
         Left = 1
-        Center = 2
-        Right = 3
     End Enum
 
     Public Enum GradientStyle
@@ -81,7 +78,6 @@ Namespace Infragistics.Win
 
     Public Structure UIElementDrawParams
         Public Element As UIElement
-        Public Graphics As Graphics
     End Structure
 
     Public Interface IUIElementDrawFilter

@@ -28,10 +28,6 @@ Namespace Global.System.Data.OleDb
         Public Sub New()
         End Sub
 
-        Public Sub New(ByVal cmdText As String)
-            ms_CommandText = cmdText & ""
-        End Sub
-
         Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection)
             ms_CommandText = cmdText & ""
             mo_Connection = connection

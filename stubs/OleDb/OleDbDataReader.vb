@@ -207,10 +207,6 @@ Namespace Global.System.Data.OleDb
         Public Sub New()
         End Sub
 
-        Public Sub New(ByVal selectCommand As OleDbCommand)
-            MyBase.SelectCommand = selectCommand
-        End Sub
-
         Public Sub New(ByVal selectCommandText As String, ByVal selectConnection As OleDbConnection)
             MyBase.SelectCommand = New OleDbCommand(selectCommandText, selectConnection)
         End Sub

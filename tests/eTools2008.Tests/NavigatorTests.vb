@@ -34,7 +34,7 @@ Public Class NavigatorTests
         Dim other As String = MakeCompanyFile("UPDATE Company SET CoName = 'Other Co';")
         Using boxes As New MessageBoxes, _
               options As New DialogAnswer(Function(f) TypeOf f Is frmOptionDlg, Sub(f) CType(f, frmOptionDlg).cmdOK.PerformClick()), _
-              chooser As New DialogAnswer(Function(f) f.Text = "Open BillQuick Data File", Sub(f) ChooseFile(f, other)), _
+              chooser As New DialogAnswer(Function(f) f.Text.EndsWith(" Data File"), Sub(f) ChooseFile(f, other)), _
               login As New DialogAnswer(Function(f) TypeOf f Is frmPassword, Sub(f) f.Close())
             ClickMenu("mnuSelectBQStandard")
             Assert.Contains(boxes.Texts, Function(t) t.Contains("could not be validated"))
