@@ -62,7 +62,7 @@ Partial Public Class frmeToolsReceive
             File1.Refresh()
 
         Catch ex As Exception
-            gp_ExceptionHandler(ex, True, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, True, "eTools 2008")
         End Try
     End Sub
 
@@ -97,7 +97,7 @@ Partial Public Class frmeToolsReceive
             File1.Refresh()
 
         Catch ex As Exception
-            gp_ExceptionHandler(ex, True, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, True, "eTools 2008")
         End Try
     End Sub
 
@@ -131,7 +131,7 @@ Partial Public Class frmeToolsReceive
             End If
 
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         End Try
     End Sub
 
@@ -146,7 +146,7 @@ Partial Public Class frmeToolsReceive
         Try
             gp_ShowHelp(1, Me)
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         End Try
     End Sub
 
@@ -158,7 +158,7 @@ Partial Public Class frmeToolsReceive
         Try
             fp_OpenAccessDB()
         Catch ex As Exception
-            gp_ExceptionHandler(ex, True, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, True, "eTools 2008")
         End Try
     End Sub
 
@@ -199,7 +199,7 @@ Partial Public Class frmeToolsReceive
             End If
 
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         End Try
     End Sub
 
@@ -208,7 +208,7 @@ Partial Public Class frmeToolsReceive
             If Not Me.Created Then Exit Sub
             fp_ShowTabInStatus("Rules - " & UltraTabControl2.SelectedTab.Text)
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         End Try
     End Sub
 
@@ -265,7 +265,7 @@ Partial Public Class frmeToolsReceive
             frmNavigator.DefInstance.tmrTC.Enabled = ChkMinutes.Checked
 
         Catch ex As Exception
-            gp_ExceptionHandler(ex, True, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, True, "eTools 2008")
         End Try
     End Sub
 
@@ -300,7 +300,7 @@ Partial Public Class frmeToolsReceive
             txtAutoUpdatefolder.Text = gf_GetRegSetting(gs_BQKey, "GENERAL", "UPDATE_FOLDER", "")
 
         Catch ex As Exception
-            gp_ExceptionHandler(ex, True, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, True, "eTools 2008")
         End Try
     End Sub
 
@@ -324,7 +324,7 @@ Partial Public Class frmeToolsReceive
             Dir1.Path = gs_DllPath
 
         Catch ex As Exception
-            gp_ExceptionHandler(ex, True, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, True, "eTools 2008")
         Finally
             fdBrowse.Dispose()
         End Try
@@ -374,7 +374,7 @@ Partial Public Class frmeToolsReceive
         Try
             gp_GetUpdates(False)
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         Finally
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         End Try

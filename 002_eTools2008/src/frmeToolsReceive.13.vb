@@ -263,7 +263,7 @@ SkipRecord:
 
             ' Rows already written by Update stay in the database.
             If dsExpenseLog.Tables.Contains("ExpenseLog") Then dsExpenseLog.Tables("ExpenseLog").RejectChanges()
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
 
         Finally
 

@@ -31,7 +31,7 @@ Partial Public Class frmeToolsReceive
                 g_dsTC.Tables("TERMS").Rows.Add(lo_Row)
             End If
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         End Try
     End Sub
 
@@ -58,7 +58,7 @@ Partial Public Class frmeToolsReceive
                 g_dsTC.Tables("CURRENCY").Rows.Add(lo_Row)
             End If
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         End Try
     End Sub
 
@@ -117,10 +117,10 @@ Partial Public Class frmeToolsReceive
             lo_Cmd.ExecuteNonQuery()
             lo_Cmd.Dispose()
 
-            MessageBox.Show("The " & ls_Label & " " & ls_ID & " did not exist in your database and has been added." & vbCrLf & "Please complete it.", "BillQuick eTools 2008", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("The " & ls_Label & " " & ls_ID & " did not exist in your database and has been added." & vbCrLf & "Please complete it.", "eTools 2008", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Catch ex As Exception
-            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+            gp_ExceptionHandler(ex, False, "eTools 2008")
         End Try
     End Sub
 

@@ -71,7 +71,7 @@ Partial Public Class frmeToolsReceive
                     Nothing, Function(i) "ModuleID=" & Val(MyDataArrayS(i)) & " AND EmployeeID='" & MyDataArrayS(i + 1).Trim.Replace("'", "''") & "'")
                 MyDataArrayS = Nothing
                 If fb_receiveSec = False Then
-                    MessageBox.Show("The receive process is stopped!" & vbNewLine & "An error was encountered while receiving Security data.", "BillQuick eTools 2008", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show("The receive process is stopped!" & vbNewLine & "An error was encountered while receiving Security data.", "eTools 2008", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If
             End If

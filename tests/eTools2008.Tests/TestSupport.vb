@@ -49,6 +49,7 @@ Public Class MessageBoxes
     Implements IDisposable
     Public ReadOnly Texts As New List(Of String)
     Private ReadOnly answer As DialogResult
+    Private ReadOnly answered As New HashSet(Of Form)
     Private WithEvents timer As New Timer With {.Interval = 50}
 
     Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK)
@@ -63,11 +64,16 @@ Public Class MessageBoxes
         Next
         For Each f As Form In forms
             Dim text As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            If text Is Nothing Then Continue For
+            If text Is Nothing OrElse Not answered.Add(f) Then Continue For
             Texts.Add(f.Text & ": " & CStr(text.GetValue(f)))
-            f.DialogResult = answer
-            f.Close()
+            ' A box shown by another thread (the mail download) is closed on that thread.
+            If f.InvokeRequired Then f.BeginInvoke(New Action(Of Form)(AddressOf Close), f) Else Close(f)
         Next
+    End Sub
+
+    Private Sub Close(ByVal f As Form)
+        f.DialogResult = answer
+        f.Close()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
