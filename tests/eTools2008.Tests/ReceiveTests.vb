@@ -353,7 +353,6 @@ Public Class ReceiveTests
     Private Sub WaitForBoxes(ByVal boxes As MessageBoxes, ByVal count As Integer)
         Dim until As Date = Now.AddSeconds(10)
         Do While boxes.Texts.Count < count AndAlso Now < until
-            Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop
         Assert.Equal(count, boxes.Texts.Count)

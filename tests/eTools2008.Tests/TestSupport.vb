@@ -43,31 +43,38 @@ Public Module TestSupport
 End Module
 
 ''' <summary>
-''' Answers every message box the program shows while it is in use, and keeps their texts.
+''' Answers every message box the program shows while it is in use, and keeps their texts. A
+''' thread timer answers each box once, on the thread that shows it, so a test waiting for the
+''' mail download's boxes need not run the UI's messages meanwhile.
 ''' </summary>
 Public Class MessageBoxes
     Implements IDisposable
     Public ReadOnly Texts As New List(Of String)
     Private ReadOnly answer As DialogResult
     Private ReadOnly answered As New HashSet(Of Form)
-    Private WithEvents timer As New Timer With {.Interval = 50}
+    Private ReadOnly timer As Threading.Timer
 
     Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK)
         Me.answer = answer
-        timer.Start()
+        timer = New Threading.Timer(AddressOf AnswerBoxes, Nothing, 50, 50)
     End Sub
 
-    Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
+    Private Sub AnswerBoxes(ByVal state As Object)
         Dim forms As New List(Of Form)
-        For Each f As Form In Application.OpenForms
-            forms.Add(f)
-        Next
+        Try
+            For Each f As Form In Application.OpenForms
+                forms.Add(f)
+            Next
+        Catch ex As InvalidOperationException
+            Return
+        End Try
         For Each f As Form In forms
             Dim text As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            If text Is Nothing OrElse Not answered.Add(f) Then Continue For
-            Texts.Add(f.Text & ": " & CStr(text.GetValue(f)))
-            ' A box shown by another thread (the mail download) is closed on that thread.
-            If f.InvokeRequired Then f.BeginInvoke(New Action(Of Form)(AddressOf Close), f) Else Close(f)
+            If text Is Nothing OrElse Not f.IsHandleCreated OrElse Not answered.Add(f) Then Continue For
+            SyncLock Texts
+                Texts.Add(f.Text & ": " & CStr(text.GetValue(f)))
+            End SyncLock
+            f.BeginInvoke(New Action(Of Form)(AddressOf Close), f)
         Next
     End Sub
 
