@@ -393,7 +393,7 @@ Partial Public Class frmMainUpdate
 
             'To Display the last active Db on Tab.
             If gs_DBDir.Length > 70 Then
-                frmNavigator.DefInstance.StatusStrip1.Items(0).Text = "Send Other (" & gs_DBDir.Substring(0, 17) & "..." & gs_DBDir.Substring(gs_DBDir.LastIndexOf("\")) & ")"
+                frmNavigator.DefInstance.StatusStrip1.Items(0).Text = "Send Other (" & gs_DBDir.Substring(0, 17) & "..." & gs_DBDir.Substring(gs_DBDir.LastIndexOfAny("\/".ToCharArray)) & ")"
             Else
                 frmNavigator.DefInstance.StatusStrip1.Items(0).Text = "Send Other (" & gs_DBDir & ")"
             End If

@@ -256,13 +256,13 @@ Partial Public Class FrmStartUp
             Body = "The following file was sent by BillQuick eTools" & Chr(13) & Chr(10) & _
                    "Data file of BillQuick." & Chr(13) & Chr(10)
             cleanFile = gf_CleanString(strBQFile)
-            tempFile = cleanFile.Substring(cleanFile.LastIndexOf("\") + 1)
+            tempFile = cleanFile.Substring(cleanFile.LastIndexOfAny("\/".ToCharArray) + 1)
 
 
             tempFile = AppPath & "\" & tempFile
             ' The mail attaches a copy in AppPath, overwriting any earlier copy. For
-            ' "C:\Data\bq.mdb" the copy is AppPath & "\bq.mdb"; a path with no backslash is used
-            ' whole, since LastIndexOf gives -1.
+            ' "C:\Data\bq.mdb" the copy is AppPath & "\bq.mdb"; a path with no "\" or "/" is used
+            ' whole, since LastIndexOfAny gives -1.
             File.Copy(cleanFile, tempFile, True)
 
 

@@ -139,7 +139,7 @@ Public Class frmMainExpense
             ' Paths over 70 characters are shortened to the first 17 characters, then "...", then
             ' the part from the last backslash. For example, a long path ending in "\Data.mdb"
             ' shows as "C:\Users\Shared\B...\Data.mdb".
-            If gs_DBDir.Length > 70 Then frmNavigator.DefInstance.StatusStrip1.Items.Item(0).Text = "Send Expenses (" & gs_DBDir.Substring(0, 17) & "..." & gs_DBDir.Substring(gs_DBDir.LastIndexOf("\")) & ")" Else frmNavigator.DefInstance.StatusStrip1.Items.Item(0).Text = "Send Expenses (" & gs_DBDir & ")"
+            If gs_DBDir.Length > 70 Then frmNavigator.DefInstance.StatusStrip1.Items.Item(0).Text = "Send Expenses (" & gs_DBDir.Substring(0, 17) & "..." & gs_DBDir.Substring(gs_DBDir.LastIndexOfAny("\/".ToCharArray)) & ")" Else frmNavigator.DefInstance.StatusStrip1.Items.Item(0).Text = "Send Expenses (" & gs_DBDir & ")"
 
         Catch ex As Exception
             gp_ExceptionHandler(ex, True, "BillQuick eTools 2008")

@@ -747,10 +747,10 @@ Partial Public Class frmMaintime
             Call fp_CustomLabelsOnMainTimeLoad()
 
             ' Paths over 70 characters are shortened to the first 17 characters, then "...", then
-            ' the part from the last backslash. A long path starting "C:\Shared Folders\" and
+            ' the part from the last "\" or "/". A long path starting "C:\Shared Folders\" and
             ' ending "\Data.mdb" shows as "C:\Shared Folders...\Data.mdb".
             If gs_DBDir.Length > 70 Then
-                frmNavigator.DefInstance.StatusStrip1.Items(0).Text = "Send Time (" & gs_DBDir.Substring(0, 17) & "..." & gs_DBDir.Substring(gs_DBDir.LastIndexOf("\")) & ")"
+                frmNavigator.DefInstance.StatusStrip1.Items(0).Text = "Send Time (" & gs_DBDir.Substring(0, 17) & "..." & gs_DBDir.Substring(gs_DBDir.LastIndexOfAny("\/".ToCharArray)) & ")"
             Else
                 frmNavigator.DefInstance.StatusStrip1.Items(0).Text = "Send Time (" & gs_DBDir & ")"
             End If

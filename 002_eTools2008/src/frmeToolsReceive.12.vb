@@ -219,7 +219,7 @@ Partial Public Class frmeToolsReceive
     Private Sub fp_ShowTabInStatus(ByVal ls_Tab As String)
         Dim ls_DB As String = gs_DBDir & ""
         If ls_DB.Length > 70 Then
-            ls_DB = ls_DB.Substring(0, 17) & "..." & ls_DB.Substring(ls_DB.LastIndexOf("\"))
+            ls_DB = ls_DB.Substring(0, 17) & "..." & ls_DB.Substring(ls_DB.LastIndexOfAny("\/".ToCharArray))
         End If
         frmNavigator.DefInstance.StatusStrip1.Items(0).Text = ls_Tab & " (" & ls_DB & ")"
     End Sub
