@@ -254,6 +254,7 @@ Partial Module mdlGproc
                     .To.Add(New System.Net.Mail.MailAddress(MyArray(intCnt)))
                 Next
 
+                .Subject = frmMainExpense.DefInstance.Txt_Subj.Text.Trim()
                 .Body = s_MailBody
                 .Attachments.Add(att)
             End With
