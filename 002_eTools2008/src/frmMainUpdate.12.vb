@@ -144,12 +144,12 @@ Partial Public Class frmMainUpdate
 
         UltraTabPageControl1.Text = "   " + gs_Employee_CusLabels(0) + "/" + gs_Vendor_CusLabels(0) + "   "
         ' The spaces on both sides pad the tab caption so the tab is wider than the label alone.
-        UltraTabPageControl2.Text = "    " + gs_Client_CusLabels(0) + "    "
-        UltraTabPageControl3.Text = "   " + gs_ActivityCode_CusLabels(0) + "   "
-        UltraTabPageControl4.Text = "   " + gs_ExpenseCode_CusLabels(0) + "   "
-        UltraTabPageControl5.Text = "    " + gs_Project_CusLabels(0) + "    "
+        UltraTabPageControl3.Text = "    " + gs_Client_CusLabels(0) + "    "
+        UltraTabPageControl6.Text = "   " + gs_ActivityCode_CusLabels(0) + "   "
+        UltraTabPageControl2.Text = "   " + gs_ExpenseCode_CusLabels(0) + "   "
+        UltraTabPageControl4.Text = "    " + gs_Project_CusLabels(0) + "    "
         ' The project control tab reuses the project term, for example "Project Control".
-        UltraTabPageControl6.Text = "   " + gs_Project_CusLabels(0) + " Control   "
+        UltraTabPageControl5.Text = "   " + gs_Project_CusLabels(0) + " Control   "
 
         ' Replace only works while the designer caption still holds the exact word "Employee",
         ' matched case by case. If that word is reworded, the custom term no longer appears.
