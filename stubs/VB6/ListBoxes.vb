@@ -8,7 +8,8 @@ Option Explicit On
 Namespace Microsoft.VisualBasic.Compatibility.VB6
 
     ' The files of Path whose names match one of the masks in Pattern ("*.ot;*.el;*.te"),
-    ' by name only, sorted, matched without regard to case. Refresh reads the folder again.
+    ' by name only, sorted, matched without regard to case. Refresh reads the folder again: an
+    ' unchanged list is left as it is, a changed one keeps the selection of the names still listed.
     Public Class FileListBox
         Inherits ListBox
 
@@ -60,9 +61,19 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
                 Next
             End If
             lsNames.Sort(StringComparer.OrdinalIgnoreCase)
+            Dim oListed(Items.Count - 1) As Object
+            Items.CopyTo(oListed, 0)
+            If String.Join(vbNullChar, oListed) = String.Join(vbNullChar, lsNames) Then Exit Sub
+            Dim lsSelected As New List(Of String)
+            For Each oItem As Object In SelectedItems
+                lsSelected.Add(CStr(oItem))
+            Next
             BeginUpdate()
             Items.Clear()
             Items.AddRange(lsNames.ToArray())
+            For Each sName As String In lsSelected
+                If Items.Contains(sName) Then SetSelected(Items.IndexOf(sName), True)
+            Next
             EndUpdate()
         End Sub
 
