@@ -195,6 +195,13 @@ Public Class ReceiveTests
                 Assert.Equal("Corrupt File! Please delete...", screen.txtPreview.Text)
             Next
             Assert.Equal({"Message: The attachment did not have valid data!", "Message: The attachment did not have any valid data!"}, boxes.Texts)
+
+            ' Both selected and deleted, the question answered Yes.
+            boxes.Answer = DialogResult.Yes
+            screen.File1.SetSelected(screen.File1.Items.IndexOf("bad.te"), True)
+            screen.File1.SetSelected(screen.File1.Items.IndexOf("bad.ot"), True)
+            screen.cmdDelete.PerformClick()
+            Assert.False(IO.File.Exists(Path.Combine(inbox, "bad.te")) Or IO.File.Exists(Path.Combine(inbox, "bad.ot")))
             screen.cmdClose.PerformClick()
         End Using
     End Sub
@@ -343,6 +350,7 @@ Public Class ReceiveTests
     ''' <summary>Selects the files in the screen's list and clicks Receive.</summary>
     Private Sub ReceiveFiles(ByVal screen As frmeToolsReceive, ByVal ParamArray files() As String)
         screen.File1.Refresh()
+        screen.File1.ClearSelected()
         For Each file As String In files
             screen.File1.SetSelected(screen.File1.Items.IndexOf(Path.GetFileName(file)), True)
         Next

@@ -26,6 +26,10 @@ Public Class SendTests
             "('" & G & "1', 'E1', 'P1', 'A1', 2.5, 'Design', '2008-03-02 00:00:00', -1, 80, 'Memo one', -1), " & _
             "('" & G & "2', 'E2', 'P1', 'A2', 1, 'Review', '2008-03-01 00:00:00', 0, NULL, NULL, 0);" & _
             "INSERT INTO TimeEntry (TEID, EmployeeID, TEDate, TransactionID) VALUES ('" & G & "3', 'E1', '2008-03-03 00:00:00', 'T1');")
+        ' The file three folders deep: its path is over 70 characters long.
+        Dim deep As String = Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(file), "Company Files", "Field Office Time Entries")).FullName
+        IO.File.Move(file, Path.Combine(deep, "company.mdb"))
+        file = Path.Combine(deep, "company.mdb")
         ' An entry already billed (with a TransactionID) is never sent.
         Dim fields() As String = SaveAndMail(file, "mnuSendTE", "TEID", "eTime", ".te")
         ' 38 fields a row in date order: TEID, EmployeeID, ProjectID, ActivityID, TEHours,
@@ -91,6 +95,7 @@ Public Class SendTests
             form.UltraTabControl1.Tabs("Project List").Selected = True
             form.cmdRefresh.PerformClick()
             Assert.Equal(lines.Skip(1), MailNow(form, ".ot").Skip(1))
+            Assert.Equal(gs_Project_CusLabels(0), form.UltraTabControl1.Tabs("Project List").Text.Trim())
             form.cmdclose.PerformClick()
             Assert.Equal(New String() {"Message", "Email Send Status"}, Captions(boxes))
         End Using
@@ -189,6 +194,8 @@ Public Class SendTests
             OpenNavigator(file)
             ClickMenu(menu)
             Dim form As Form = If(ext = ".te", CType(frmMaintime.DefInstance, Form), frmMainExpense.DefInstance)
+            ' The status bar names the file; a path over 70 characters is shortened to its start and its name.
+            Assert.EndsWith("(" & If(file.Length > 70, file.Substring(0, 17) & ".../company.mdb", file) & ")", frmNavigator.DefInstance.StatusStrip1.Items(0).Text)
             Assert.Equal(New String() {"2", "1"}, Viewed(form, id))
             Assert.Equal(" Selected Records = 2", Ctl(form, "Label10").Text)
             Dim fields() As String = OneLine(SaveLater(form, ext))
@@ -281,11 +288,13 @@ Public Class SendTests
         ClickBox(Ctl(form, "chkSkipEmail"))
         Ctl(form, "Txt_From").Text = "office@example.com"
         Ctl(form, "txt_To").Text = "field@example.com"
+        Ctl(form, "Txt_Subj").Text = "Week 10"
         smtp.Configure()
         Dim before As Integer = Directory.GetFiles(AppPath, "*" & ext).Length
         Ctl(form, "cmdSend").PerformClick()
         ' The file is written beside the program, mailed, and deleted.
         Assert.Equal(before, Directory.GetFiles(AppPath, "*" & ext).Length)
+        Assert.Matches("(?m)^Subject: Week 10\r?$", smtp.OnlyMail())
         Return smtp.OnlyAttachment(ext).Split({vbCrLf, vbLf}, StringSplitOptions.None)
     End Function
 End Class
@@ -359,11 +368,14 @@ Public Class SmtpServer
         Next
     End Sub
 
+    ''' <summary>The text of the one mail received since Configure.</summary>
+    Public Function OnlyMail() As String
+        Return IO.File.ReadAllText(Assert.Single(Directory.GetFiles(Path.Combine(maildir, "new"))))
+    End Function
+
     ''' <summary>The text of the one attachment (named *ext) of the one mail received since Configure.</summary>
     Public Function OnlyAttachment(ByVal ext As String) As String
-        Dim mails() As String = Directory.GetFiles(Path.Combine(maildir, "new"))
-        Assert.Single(mails)
-        Dim text As String = IO.File.ReadAllText(mails(0))
+        Dim text As String = OnlyMail()
         ' The attachment is the base64 part whose headers name the file.
         Dim named As Integer = text.IndexOf(ext & """", StringComparison.Ordinal)
         Assert.True(named > 0, "no " & ext & " attachment in " & text)

@@ -50,12 +50,13 @@ End Module
 Public Class MessageBoxes
     Implements IDisposable
     Public ReadOnly Texts As New List(Of String)
-    Private ReadOnly answer As DialogResult
+    ' The button each box is answered with; a test may change it between boxes.
+    Public Answer As DialogResult
     Private ReadOnly answered As New HashSet(Of Form)
     Private ReadOnly timer As Threading.Timer
 
     Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK)
-        Me.answer = answer
+        Me.Answer = answer
         timer = New Threading.Timer(AddressOf AnswerBoxes, Nothing, 50, 50)
     End Sub
 
@@ -79,7 +80,7 @@ Public Class MessageBoxes
     End Sub
 
     Private Sub Close(ByVal f As Form)
-        f.DialogResult = answer
+        f.DialogResult = Answer
         f.Close()
     End Sub
 
