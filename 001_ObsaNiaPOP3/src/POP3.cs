@@ -267,6 +267,8 @@ namespace ObsaNia.POP3
 				s = sr.ReadLine();
 				if(s == null)
 					throw new Exception("Response from server is negative");
+				if(data.Length == 0 && s.StartsWith("-ERR"))
+					throw new Exception(s.Replace("-ERR ", ""));
 				data.Append(s);
 				data.Append("\r\n");
 				totalBuf += s.Length; // Just Added Length of Each Packet to Total Bytes
