@@ -56,6 +56,9 @@ namespace ObsaNia.POP3 {
 						list.Add(Convert.ToByte(sChars[j]));
 					}
 				}
+				if (i < sStrings.Length - 1 && !sStrings[i].EndsWith("=\r")) {
+					list.Add((byte)'\n');
+				}
 			}
 
 			try {
@@ -137,7 +140,7 @@ namespace ObsaNia.POP3 {
 
 			switch (sCmd) {
 				case "Q":
-					bytes = Utils.GetByteArray(sSubject, sCharset);
+					bytes = Utils.GetByteArray(sSubject.Replace('_', ' '), sCharset);
 					break;
 				case "B":
 					bytes = Convert.FromBase64String(sSubject);
