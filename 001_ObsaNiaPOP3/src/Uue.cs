@@ -88,6 +88,7 @@ namespace ObsaNia.POP3 {
 						UueFile f;
 						int dataStart = s.IndexOf("\r\n", p) + 2; 
 						int dataEnd = GetDataEnd(s, dataStart);
+						if (dataEnd == -1) break;
 
 						f = new UueFile();
 						f.FilePermissions = s.Substring(p + 6,3);
