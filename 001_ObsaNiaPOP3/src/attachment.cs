@@ -153,7 +153,7 @@ namespace ObsaNia.POP3 {
 						Data_ = Encoding.Default.GetBytes(buffer.Substring(StartIndex));
 					}
 				}
-				EstimatedSize_ = Data_.Length;
+				EstimatedSize_ = Data_ == null ? 0 : Data_.Length;
 			}
 			if (IsFileAttachment_ == false && FileName_.Length > 0) {IsFileAttachment_ = true;}
 			if (ContentType.IndexOf("text") != -1) {IsAnyAttachments_ = true;}
