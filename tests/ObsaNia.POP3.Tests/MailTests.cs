@@ -1,8 +1,11 @@
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.Net;
+using System.Net.Sockets;
 using System.Reflection;
 using System.Text;
+using System.Threading.Tasks;
 using ObsaNia.POP3;
 using Xunit;
 
@@ -69,17 +72,48 @@ public class MailTests
 			"MIME-Version: 1.0\r\nContent-Type: multipart/mixed; boundary=\"XYZ\"\r\n\r\n" +
 			"--XYZ\r\nContent-Type: text/plain; charset=us-ascii\r\n\r\nEntries attached\r\n" +
 			"--XYZ\r\nContent-Type: application/octet-stream; name=\"hours.te\"\r\nContent-Transfer-Encoding: base64\r\n" +
-			"Content-Disposition: attachment; filename=\"hours.te\"\r\n\r\n" + Convert.ToBase64String(content) + "\r\n--XYZ--\r\n";
+			"Content-Disposition: attachment; filename=\"hours.te\"\r\n\r\n" + Convert.ToBase64String(content) + "\r\n" +
+			"--XYZ\r\nContent-Type: text/plain; name=\"costs.el\"\r\nContent-Transfer-Encoding: quoted-printable\r\n\r\n" +
+			"<E>=09E1=0912.50\r\n<E>=09E2=09=3D4\r\n--XYZ--\r\n";
 		string file = Path.GetTempFileName();
+		string costs = Path.GetTempFileName();
 
 		EmailMessage message = EmailMessage.Parse(mail);
-		Attachment attachment = null;
 		foreach (Attachment a in message.Attachments)
-			if (a.FileName == "hours.te") attachment = a;
-		attachment.Save(file);
+			if (a.FileName != "") a.Save(a.FileName == "hours.te" ? file : costs);
 
 		Assert.True(message.IsAnyAttachments);
 		Assert.Equal("Time entries", message.Subject);
 		Assert.Equal(content, File.ReadAllBytes(file));
+		Assert.Equal("<E>\tE1\t12.50\r\n<E>\tE2\t=4", File.ReadAllText(costs));
+	}
+
+	[Fact]
+	public void RetrievingAMessageTheServerRefusesThrowsItsError()
+	{
+		TcpListener listener = new TcpListener(IPAddress.Loopback, 0);
+		listener.Start();
+		Task.Run(() => {
+			using (TcpClient client = listener.AcceptTcpClient()) {
+				StreamReader reader = new StreamReader(client.GetStream());
+				StreamWriter writer = new StreamWriter(client.GetStream()) { AutoFlush = true };
+				writer.Write("+OK ready\r\n");
+				for (string line = reader.ReadLine(); line != null && line != "QUIT"; line = reader.ReadLine())
+					writer.Write(line.StartsWith("RETR") ? "-ERR no such message\r\n" : "+OK\r\n");
+			}
+		});
+		POP3 pop = new POP3("127.0.0.1", ((IPEndPoint)listener.LocalEndpoint).Port, "field", "secret");
+		try {
+			Assert.True(pop.Connect());
+			Assert.True(pop.Login());
+			Task<EmailMessage> retrieve = Task.Run(() => pop.GetMessage(7, false));
+
+			Assert.Equal(0, Task.WaitAny(new Task[] { retrieve }, 10000));
+			Assert.Equal("no such message", retrieve.Exception.InnerException.Message);
+		}
+		finally {
+			((TcpClient)pop).Close();
+			listener.Stop();
+		}
 	}
 }
