@@ -1,7 +1,7 @@
 -- The company database: every table and column the program reads or writes, for the SQLite files
 -- that stand in for the Jet company file (.mdb) and for an SQL Server catalog (<catalog>.mdf in the
 -- server folder); see stubs/OleDb. Make a company file with Debian's sqlite3:
---     sqlite3 demo.mdb < 002_eTools2008/schema.sql
+--     sqlite3 demo.mdb < eTools2008/schema.sql
 -- Column types, as the OleDb stand-in reads them back:
 --   TEXT COLLATE NOCASE   text, compared without regard to letter case as Jet does
 --   DATETIME              a date, stored as 'yyyy-MM-dd HH:mm:ss' text so that BETWEEN compares
