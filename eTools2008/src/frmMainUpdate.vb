@@ -1,6 +1,11 @@
 Option Strict Off
 Option Explicit On
 Imports BQTimeLock90Net.Timelock
+Imports VB = Microsoft.VisualBasic
+Imports Infragistics.Win.UltraWinGrid
+Imports System.Data.SqlClient
+Imports Infragistics.Win
+Imports Microsoft.VisualBasic.Compatibility
 Partial Public Class frmMainUpdate
     Inherits System.Windows.Forms.Form
 #Region "Default Instance"
