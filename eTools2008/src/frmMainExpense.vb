@@ -733,7 +733,7 @@ Public Class frmMainExpense
             If objT.Text = String.Empty Then Return
             ' A value above this limit, or text that does not convert, is undone. Cancel stays
             ' False, so focus still moves on.
-            If (CDbl(objT.Text) > 922337203685477.5) Then
+            If (CDbl(objT.Text) > CurrencyMaxValue) Then
                 objT.Undo()
                 eventArgs.Cancel = False
             End If

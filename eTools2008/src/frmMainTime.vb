@@ -1169,7 +1169,7 @@ Partial Public Class frmMaintime
         Try
             If IsDBNull(oTextbox.Text) Then
             ElseIf oTextbox.Text = String.Empty Then
-            ElseIf CDbl(oTextbox.Text) > 922337203685477.5# Then
+            ElseIf CDbl(oTextbox.Text) > CurrencyMaxValue Then
                 oTextbox.Undo()
                 e.Cancel = False
             End If

@@ -123,7 +123,7 @@ Partial Public Class frmMainUpdate
             If textbox.Text = String.Empty Then : Exit Sub : End If
             ' 922337203685477.5 matches the top of the SQL Server money range, about
             ' 922,337,203,685,477.58, so any accepted value fits a currency field.
-            If CDbl(textbox.Text) > 922337203685477.5 Then
+            If CDbl(textbox.Text) > CurrencyMaxValue Then
                 textbox.Undo()
                 e.Cancel = False
             End If
