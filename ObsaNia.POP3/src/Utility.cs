@@ -13,7 +13,6 @@ namespace ObsaNia.POP3 {
 		internal static void LogError(string strText) {
 			if (IsDebugged) {
 				FileInfo fInfo = null;
-				FileStream fStream = null;
 				StreamWriter sWriter = null;
 				try {
 					fInfo = new FileInfo(LogFile);
@@ -27,10 +26,6 @@ namespace ObsaNia.POP3 {
 					if (sWriter != null) {
 						sWriter.Close();
 						sWriter = null;
-					}
-					if (fStream != null) {
-						fStream.Close();
-						fStream = null;
 					}
 				}
 			}

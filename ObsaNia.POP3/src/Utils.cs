@@ -31,8 +31,7 @@ namespace ObsaNia.POP3 {
 		}
 
 		public static byte[] GetByteArray(string sString, string charset) {
-			string buf = sString;
-			string[] sStrings = buf.Split('\n');
+			string[] sStrings = sString.Split('\n');
 			ArrayList list = new ArrayList();
 			for (int i=0; i < sStrings.Length; i++) {
 				char[] sChars = sStrings[i].ToCharArray();
