@@ -7,6 +7,9 @@ Imports System.Threading
 #End Region
 Partial Public Class FrmStartUp
 	Inherits System.Windows.Forms.Form
+
+	Private strMailTo As String
+	Private strMailFrom As String
 	
 	
 	Private Sub btnFinish_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnFinish.Click
@@ -121,6 +124,8 @@ Partial Public Class FrmStartUp
                     ' strBQFile must be set before Start, because SendDataFile reads it on the new
                     ' thread.
                     strBQFile = txtBQFile.Text.Trim
+                    strMailTo = txtDBEmailTo.Text.Trim
+                    strMailFrom = txtSSendFrom.Text.Trim
                     Thr.Start()
 
                 Catch ex As Exception
@@ -250,7 +255,7 @@ Partial Public Class FrmStartUp
             Dim SMTPClient As SmtpClient
 
             subject = "BillQuick Data File Sent By eTools"       'Subject Text
-            TempString = txtDBEmailTo.Text.Trim
+            TempString = strMailTo
             tempArray = Split(TempString, ",")
 
             Body = "The following file was sent by BillQuick eTools" & Chr(13) & Chr(10) & _
@@ -272,7 +277,7 @@ Partial Public Class FrmStartUp
             SMTPusr = New System.Net.NetworkCredential
 
             With MyMail
-                From = txtSSendFrom.Text.Trim
+                From = strMailFrom
                 .From = New MailAddress(From)
 
                 ' Each comma-separated entry becomes its own recipient, and an entry MailAddress
@@ -361,18 +366,21 @@ Partial Public Class FrmStartUp
 
             Try
                 SMTPClient.Send(MyMail)
-
+            Finally
                 Try
                     ' The attachment keeps the copied file open, so it is disposed before Kill
                     ' deletes the copy.
                     attachment.Dispose()
+                    MyMail.Dispose()
                 Catch ex As Exception
 
                 End Try
 
-                Kill(tempFile)
-            Catch ex As Exception
+                Try
+                    Kill(tempFile)
+                Catch ex As Exception
 
+                End Try
             End Try
 
             MessageBox.Show("Your data file has been successfully sent!", "Email Send Status", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -393,10 +401,18 @@ Partial Public Class FrmStartUp
 
         Finally
 
-            lblsenddatabse.Visible = False
+            Try
+                If Not Me.IsDisposed AndAlso Me.IsHandleCreated Then Me.BeginInvoke(New MethodInvoker(AddressOf HideSendLabel))
+            Catch ex As InvalidOperationException
+
+            End Try
 
         End Try
 
+    End Sub
+
+    Private Sub HideSendLabel()
+        lblsenddatabse.Visible = False
     End Sub
 
 	Private Sub cmbServerName_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbServerName.TextChanged
