@@ -204,7 +204,7 @@ Partial Public Class FrmStartUp
             Return True
 
         Catch ex As Exception
-            If cn.State = ConnectionState.Open Then
+            If cn IsNot Nothing AndAlso cn.State = ConnectionState.Open Then
                 cn.Close()
                 cn = Nothing
             End If
@@ -527,7 +527,9 @@ checkversion3sql_Error:
 
                 End If
 
-
+                ole_rs.Close()
+                cn1.Close()
+                gp_cnGlobal(bLoadMSODBC, ls_ConnectString)
                 GoTo checkversion1
 
             End While
@@ -562,7 +564,8 @@ checkversion3sql_Error:
         End If
 
         If Err.Number = -2147217865 Then
-            Resume Next
+            gf_checkversion3SQLst = False
+            Exit Function
         End If
 
         If Err.Number <> 3356 And Err.Number <> 3024 Then
@@ -588,7 +591,7 @@ checkversion3sql_Error:
         Try
             Dim fdBrowse As New FolderBrowserDialog
 
-            fdBrowse.ShowDialog()
+            If fdBrowse.ShowDialog() <> DialogResult.OK Then Exit Sub
             txtAutoUpdatefolder.Text = fdBrowse.SelectedPath
             gf_SaveRegSetting(gs_BQKey, "GENERAL", "UPDATE_FOLDER", txtAutoUpdatefolder.Text.Trim)
         Catch ex As Exception
