@@ -258,7 +258,7 @@ Partial Public Class frmMainUpdate
         ' with a blank end sets the end to "E01", a one-ID range.
         If cmbemployee1.Text.Trim <> "" And cmbemployee2.Text.Trim = "" Then
             cmbemployee2.Text = cmbemployee1.Text.Trim
-            OptAllEmployee.Checked = True
+            OptFromEmployee.Checked = True
         End If
     End Sub
 
