@@ -72,7 +72,7 @@ Partial Public Class frmMainUpdate
     ''' Selects the whole entry on focus so that typing a new multiplier replaces the old one
     ''' instead of adding to it.
     ''' </summary>
-    Private Sub txtCurMulEmp_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurMulEmp.Enter, txtCurMulAct.Enter, txtCurMulExp.Enter, txtCurMulProj.TextAlignChanged
+    Private Sub txtCurMulEmp_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurMulEmp.Enter, txtCurMulAct.Enter, txtCurMulExp.Enter, txtCurMulProj.Enter
         Dim textbox As System.Windows.Forms.TextBox
         textbox = sender
         textbox.SelectionLength = Len(textbox.Text)
