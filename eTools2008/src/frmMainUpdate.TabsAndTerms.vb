@@ -8,7 +8,8 @@ Partial Public Class frmMainUpdate
             ' The Static initializer runs only on the first event, and the value survives between
             ' calls. It holds the tab that was selected when the previous call reached its end, so
             ' the second Select Case below can see which tab is being left.
-            Static tabOld As Object = UltraTabControl1.SelectedTab
+            Static tabOld As Object = e.PreviousSelectedTab
+            If tabOld Is Nothing Then tabOld = UltraTabControl1.SelectedTab
 
             ' Sync the buttons to the tab just entered. A checked tab checkbox disables View and
             ' Send. When it is unchecked, the buttons are enabled only once that list's SQL string

@@ -36,6 +36,12 @@ Namespace Infragistics.Win.UltraWinTabControl
 
     Public Class SelectedTabChangedEventArgs
         Inherits EventArgs
+
+        Public Sub New(ByVal previousSelectedTab As UltraTab)
+            Me.PreviousSelectedTab = previousSelectedTab
+        End Sub
+
+        Public ReadOnly Property PreviousSelectedTab() As UltraTab
     End Class
 
     Public Class UltraTabControl
@@ -86,10 +92,11 @@ Namespace Infragistics.Win.UltraWinTabControl
             End Get
             Set(ByVal value As UltraTab)
                 If value Is m_Selected Then Return
+                Dim previous As UltraTab = m_Selected
                 m_Selected = value
                 fp_LayoutPages()
                 Invalidate()
-                RaiseEvent SelectedTabChanged(Me, New SelectedTabChangedEventArgs())
+                RaiseEvent SelectedTabChanged(Me, New SelectedTabChangedEventArgs(previous))
             End Set
         End Property
 
