@@ -63,6 +63,8 @@ Partial Public Class frmMainUpdate
             ' A new adapter is built here, and every later query in this method reuses its
             ' SelectCommand by swapping CommandText. Code added below this point runs on this
             ' adapter.
+            daCFill.SelectCommand.Dispose()
+            daCFill.Dispose()
             daCFill = New OleDb.OleDbDataAdapter("SELECT Distinct(ProjectState) FROM Project WHERE ProjectState IS NOT NULL AND ProjectState<>''", mdlGmain.cnGlobal)
             If Not dsCFill.Tables("rsPr1_CFill") Is Nothing Then dsCFill.Tables("rsPr1_CFill").Clear()
             daCFill.Fill(dsCFill, "rsPr1_CFill")
@@ -98,6 +100,8 @@ Partial Public Class frmMainUpdate
             ' checked, only states of rows with IsSub = 0 are loaded; otherwise only rows with
             ' IsSub = -1. Changing OptEmployee later does not refill the list unless this method
             ' runs again.
+            daCFill.SelectCommand.Dispose()
+            daCFill.Dispose()
             If OptEmployee.Checked = True Then
                 daCFill = New OleDb.OleDbDataAdapter("SELECT Distinct(EmpState) FROM Employee WHERE EmpState IS NOT NULL AND EmpState<>''And IsSub=0", mdlGmain.cnGlobal)
             Else
