@@ -207,6 +207,7 @@ Public Class frmMainExpense
 #End Region
     Private Sub chkSkipEmail_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkSkipEmail.Click
         Try
+            Dim oldImage As Image = cmdSend.Image
             If chkSkipEmail.Checked Then
                 txt_To.Enabled = False
                 Txt_From.Enabled = False
@@ -222,6 +223,7 @@ Public Class frmMainExpense
                 cmdSend.Text = "&Send"
                 cmdSend.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "email.gif"))
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
         End Try
@@ -584,8 +586,8 @@ Public Class frmMainExpense
                 End If
             End If
         Catch ex As Exception
+            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
         Finally
-            ' Any exception in this handler is dropped without a message.
             Cursor.Current = Cursors.Default
         End Try
     End Sub

@@ -859,6 +859,7 @@ Partial Public Class frmMaintime
     ''' </summary>
     Private Sub chkSkipEmail_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkSkipEmail.Click
         Try
+            Dim oldImage As Image = cmdSend.Image
             If chkSkipEmail.Checked Then
                 txt_To.Enabled = False
                 Txt_From.Enabled = False
@@ -874,6 +875,7 @@ Partial Public Class frmMaintime
                 cmdSend.Text = "&Send"
                 cmdSend.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "email.gif"))
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             Application.DoEvents()
 
             Return
@@ -986,7 +988,7 @@ Partial Public Class frmMaintime
 
             Return
         Catch ex As Exception
-            ' Errors end the send quietly, with no message.
+            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
             Return
         Finally
             System.Windows.Forms.Cursor.Current = Cursors.Default

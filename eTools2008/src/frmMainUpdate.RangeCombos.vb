@@ -100,6 +100,7 @@ Partial Public Class frmMainUpdate
 	Private Sub chkSkipEmail_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSkipEmail.Click
 		
 		Try 
+			Dim oldImage As Image = cmdSend.Image
 			' Checked means save instead of e-mail. The address, subject and save-address controls
 			' are disabled, and the button caption and image switch to match.
 			If chkSkipEmail.CheckState = System.Windows.Forms.CheckState.Checked Then 'Checked
@@ -121,6 +122,7 @@ Partial Public Class frmMainUpdate
                 cmdSend.Text = "&Send"
                 cmdSend.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "email.gif"))
 			End If
+			If oldImage IsNot Nothing Then oldImage.Dispose()
 			' Lets the disabled controls and the new button image repaint before the handler
 			' returns.
 			System.Windows.Forms.Application.DoEvents()
@@ -577,6 +579,7 @@ Partial Public Class frmMainUpdate
 			End If
 			
 		Catch ex As System.Exception
+			gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
 		Finally
 			' This also runs on the Exit Sub returns above, so the wait cursor is cleared on every
 			' path.
