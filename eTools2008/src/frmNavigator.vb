@@ -302,7 +302,7 @@ Public Class frmNavigator
                         ls_auto_down = "WEEKLY"
                     End If
 
-                    ls_weeklyday = gf_GetRegSetting(gs_BQKey, "FrmStartUp", "DOWNLOAD_WEEKLYON", "FALSE")
+                    ls_weeklyday = gf_GetRegSetting(gs_BQKey, "FrmStartUp", "DOWNLOAD_WEEKLYON", "")
 
                     If ls_weeklyday <> "" And ls_auto_down = "WEEKLY" Then
                         ls_auto_down = "WEEKLYON"
@@ -321,7 +321,7 @@ Public Class frmNavigator
                         ls_auto_down = "MONTHLY"
                     End If
 
-                    ll_day = gf_GetRegSetting(gs_BQKey, "FrmStartUp", "DOWNLOAD_DAYON", "FALSE")
+                    ll_day = gf_GetRegSetting(gs_BQKey, "FrmStartUp", "DOWNLOAD_DAYON", "")
 
                     If UCase(ll_day) <> "" And ls_auto_down = "MONTHLY" Then
                         ls_auto_down = "DAYON"
