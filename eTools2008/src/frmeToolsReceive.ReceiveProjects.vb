@@ -553,7 +553,8 @@ Partial Public Class frmeToolsReceive
                             End If
 
                             If (MyDataArrayClient(x + 55).Trim + "") <> "" Then
-                                sSQL &= ", ProjectBillSchedRecurrAmt=" & Convert.ToDouble(MyDataArrayClient(x + 55).Trim)
+                                sSQL &= ", ProjectBillSchedRecurrAmt=?"
+                                myAcCmd.Parameters.AddWithValue("@ProjectBillSchedRecurrAmt", fp_FieldValue(MyDataArrayClient(x + 55)))
                             End If
 
                             If (MyDataArrayClient(x + 56).Trim + "") <> "" Then
