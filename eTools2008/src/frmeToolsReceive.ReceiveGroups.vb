@@ -312,6 +312,7 @@ PROC_ERR:
 
         oleDbDataAdapter_Act.Fill(dsActivity, "Activity_Grp")
 
+        iRecord = 0
         ' Same triple layout as the expense details: (detail GUID, activity id, group id).
         For i = 0 To UBound(MyDataArrayAGD) Step 3
 
@@ -351,6 +352,7 @@ PROC_ERR:
             objProg.Refresh()
             objProg.UltraLabel1.Text = " Reading [" & gs_ActivityCode_CusLabels(0) & " Group] Record " & iRecord & " of " & ATotal_Records
             objProg.UltraProgressBar1.Value = iRecord
+            iRecord = iRecord + 1
 
         Next
 
