@@ -94,7 +94,7 @@ Partial Public Class frmeToolsReceive
                 drClient = dsClient.Tables("Client").NewRow
                 With drClient
                     .BeginEdit()
-                    .Item("ClientID") = ClientID
+                    .Item("ClientID") = Trim(ClientID)
                     .Item("ClientCompany") = "eTools created this temp client"
                     .Item("ClientLName") = "Please Complete"
                     .Item("ClientFName") = "Please Complete"
@@ -162,7 +162,7 @@ Partial Public Class frmeToolsReceive
                     .Item("ProjectStreet") = "Please complete"
                     .Item("ProjectStreet2") = "Please complete"
                     .Item("ProjectCity") = "Please complete"
-                    .Item("ClientID") = ClientID 'ClientID
+                    .Item("ClientID") = Trim(ClientID) 'ClientID
                     .Item("EmployeeID") = Trim(employeeid)  'EmployeeID 
                     .Item("ProjectConType") = "Hourly"
                     .Item("ProjectConAmt") = 0
@@ -292,9 +292,10 @@ Partial Public Class frmeToolsReceive
                 With drNewExpense
                     .BeginEdit()
                     .Item("ExpID") = Trim(pExpenseID)
-                    ' The split uses the untrimmed ID. For example, "TRV:02" gives "TRV".
+                    ' The split uses the untrimmed ID. For example, "TRV:02" gives code "TRV" and
+                    ' sub "02"; an ID without a colon gives an empty sub.
                     .Item("ExpCode") = (pExpenseID.Split(":"))(0)
-                    .Item("ExpSub") = (pExpenseID.Split(":"))(0)
+                    .Item("ExpSub") = If(InStr(pExpenseID, ":") > 0, Mid(pExpenseID, InStr(pExpenseID, ":") + 1), "")
                     .Item("ExpDescription") = "Please Complete"
                     .Item("ExpCost") = 0
                     .Item("Tax1_Rate") = 0
