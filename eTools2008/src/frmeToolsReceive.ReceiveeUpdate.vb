@@ -6,7 +6,7 @@ Partial Public Class frmeToolsReceive
 	''' <summary>
 	''' Loads every tagged section of the selected file, in a fixed order, through the matching
 	''' receive routine. The first routine that reports failure stops the import, and the file is
-	''' then not marked as imported. Any exception ends the import with no message.
+	''' then not marked as imported. Any exception ends the import and its message is shown.
 	''' </summary>
 	Public Sub fp_ReceiveeUpdate(ByVal sFile As String)
         ' Start and End values hold 1-based InStr positions, or 0 when the tag is absent. Only the
@@ -458,10 +458,9 @@ Partial Public Class frmeToolsReceive
 
             End If
 
-            ' StartPC now holds the <AI> position, and <CC> is not in this list. A file holding
-            ' only <PC> or only <CC> sections is therefore reported as having no valid data, even
-            ' though those sections were already loaded above.
-            If StartPC = 0 And StartE = 0 And StartA = 0 And StartP = 0 And StartMD = 0 And StartMER = 0 And StartMEE = 0 And StartEF = 0 And StartEFD = 0 And StartF = 0 And StartFD = 0 And StartC = 0 And StartXG = 0 And StartXGD = 0 And StartAG = 0 And StartAGD = 0 And StartEG = 0 And StartEGD = 0 And StartS = 0 And StartEV = 0 And StartT = 0 Then
+            ' StartPC now holds the <AI> position, so the <PC> tag is searched again here, and
+            ' <CC> is checked through StartCC1.
+            If StartPC = 0 And InStr(gs_NetString, "<PC>") = 0 And StartCC1 = 0 And StartE = 0 And StartA = 0 And StartP = 0 And StartMD = 0 And StartMER = 0 And StartMEE = 0 And StartEF = 0 And StartEFD = 0 And StartF = 0 And StartFD = 0 And StartC = 0 And StartXG = 0 And StartXGD = 0 And StartAG = 0 And StartAGD = 0 And StartEG = 0 And StartEGD = 0 And StartS = 0 And StartEV = 0 And StartT = 0 Then
                 MessageBox.Show("The attachment did not have any valid data!", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ' Exit Sub skips the marker and the delete prompt. Finally still closes the
                 ' progress window.
@@ -489,13 +488,13 @@ Partial Public Class frmeToolsReceive
                 System.IO.File.Delete(sFileName)
                 ' This assumes sFile is the selected item in File1. If nothing is selected,
                 ' RemoveAt throws after the file is already deleted, and the exception is
-                ' swallowed by the Catch.
+                ' reported by the Catch.
                 File1.Items.RemoveAt(File1.SelectedIndex)
                 File1.Refresh()
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("The receive process is stopped!" & vbNewLine & ex.Message, "BillQuick eTools 2008", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally
             ' This runs on every path, including each Exit Sub, so the progress window never stays
             ' open and the navigator always comes back.
