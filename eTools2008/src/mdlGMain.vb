@@ -339,9 +339,10 @@ Friend Module mdlGMain
                 Else
                     '******** MOdified for new connectstr ***
                     gs_DBPwd = gf_GetPwd(gs_DBDir)
+                    gs_TempDBDir = gs_DBDir
+                    gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=" & gs_DBPwd
                     '*** MODIFIED - To call CheckPassword routine
                     Call CheckPassword(gs_DBDir, gs_ConnectString)
-                    gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=" & gs_DBPwd
                     Call DeclareRegistry.gp_WritetoReg("software\BRINOMEX\ET90", "Database", gs_DBDir & "")
                     '***** Closing if cnGlobal object is alive  ****
                     cnGlobal.Close()
@@ -798,6 +799,7 @@ l_exit:
                 ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_TempDBDir & ";Jet OLEDB:Database Password=" & msg
             Else
                 gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
+                Return True
             End If
             Return False
         End Try
@@ -1061,7 +1063,7 @@ GetNextUpdate:
         ls_VerThis = System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).FileMajorPart
         ls_PatchThis = System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).FileMinorPart
         ls_CurrentPatch = System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).FileBuildPart
-        If CInt(ls_VerMajor) >= CInt(ls_VerThis) And CInt(ls_VerMinor) >= CInt(ls_PatchThis) And CInt(ls_Patch) > CInt(ls_CurrentPatch) Then
+        If CInt(ls_VerMajor) > CInt(ls_VerThis) Or (CInt(ls_VerMajor) = CInt(ls_VerThis) And (CInt(ls_VerMinor) > CInt(ls_PatchThis) Or (CInt(ls_VerMinor) = CInt(ls_PatchThis) And CInt(ls_Patch) > CInt(ls_CurrentPatch)))) Then
             If ls_AutoUpdate <> "1" Then
                 lUpdateXML = ""
                 If Not MessageOnly Then 'Used only for real update
@@ -1159,6 +1161,7 @@ GetNextUpdate:
 
                 gb_CancelPressed = False
                 Dim BytesLeft As Long = 0
+                Try
                 Do
                     BytesRead = myStream.Read(writeData, 0, 1000)
                     myFile.Write(writeData, 0, BytesRead)
@@ -1175,6 +1178,13 @@ GetNextUpdate:
                         GoTo l_CloseDownload
                     End If
                 Loop While BytesRead
+                Catch
+                    myStream.Close()
+                    myFile.Close()
+                    myResp.Close()
+                    msgForm.Close()
+                    Throw
+                End Try
                 msgForm.pbProg.Value = msgForm.pbProg.Maximum
                 If gs_AutoUpdateFolder <> "" Then
                     If IO.File.Exists(gs_AutoUpdateFolder + "\eToolsUpdate.exe") Then
@@ -1194,7 +1204,7 @@ l_CloseDownload:
                 msgForm = Nothing
                 retData = "Done"
             Else
-                Dim myReader As New IO.StreamReader(myResp.GetResponseStream, System.Text.Encoding.UTF7)
+                Dim myReader As New IO.StreamReader(myResp.GetResponseStream, System.Text.Encoding.UTF8)
                 retData = myReader.ReadToEnd()
                 myReader.Close()
             End If
