@@ -16,9 +16,9 @@ Partial Friend Module mdlGproc
     Public Sub fp_SendProjControl(ByRef objProg As frmSendReceive)
         'All errors will be trapped and ignored.
         'This procedure without data will not be passed for sending.
+        Dim rsPC As OleDbDataReader = Nothing
+        Dim rsPCCommand As OleDbCommand = Nothing
         Try
-            Dim rsPC As OleDbDataReader
-            Dim rsPCCommand As OleDbCommand
 
             'Rebuild the SQL string
             If isDirtyProjctn Then
@@ -83,7 +83,7 @@ Partial Friend Module mdlGproc
                         iCount = 0
                         ' The bar is reset for the allocated-items pass.
                         objProg.UltraProgressBar1.Minimum = 0
-                        objProg.UltraProgressBar1.Maximum = 100
+                        objProg.UltraProgressBar1.Maximum = CInt(rsPCCount)
 
                         'Now send allocated items data
                         MyDataPC = MyDataPC & vbTab & "<AI>"
@@ -100,7 +100,7 @@ Partial Friend Module mdlGproc
 
                             iCount = CShort(iCount + 1)
                             objProg.UltraLabel1.Text = "Writing Project Control " & CStr(iCount) & " of " & rsPCCount
-                            objProg.UltraProgressBar1.Value = iCount
+                            objProg.UltraProgressBar1.Value = Math.Min(CInt(iCount), objProg.UltraProgressBar1.Maximum)
 
                             objProg.Refresh()
                             System.Windows.Forms.Application.DoEvents()
@@ -128,6 +128,8 @@ SkipSQLFill:
             fb_DataOK = True
 
         Catch ex As Exception
+            If rsPC IsNot Nothing AndAlso Not rsPC.IsClosed Then rsPC.Close()
+            If rsPCCommand IsNot Nothing Then rsPCCommand.Dispose()
             gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
             ' Caller reads this flag to tell a failed section from a sent or skipped one.
             fb_DataOK = False
@@ -255,6 +257,7 @@ SkipSQLFill:
                 MyDataCliContact = MyDataCliContact & vbTab & rsCliContact!CliConMemo & ""
 
                 objProg.Refresh()
+                iCount = CShort(iCount + 1)
                 objProg.UltraLabel1.Text = "Writing Client Contact " & CStr(iCount) & " of " & rsCliContactCount
                 objProg.UltraProgressBar1.Value = iCount
                 System.Windows.Forms.Application.DoEvents()
