@@ -14,6 +14,8 @@ Partial Module mdlGproc
     ''' </summary>
     Public Sub fp_sendFeeSchedule(ByRef objProg As frmSendReceive)
 
+        Dim rsOpen As OleDbDataReader = Nothing
+        Dim cmdOpen As OleDbCommand = Nothing
         On Error GoTo Err_Renamed
 
         ' CheckState 1 is Checked and 0 is Unchecked. A section is built only when ChkProject is
@@ -31,6 +33,8 @@ Partial Module mdlGproc
                         ' If the count is above zero but the query returns no rows, the packet is
                         ' just "<F>\t<F/>".
                         rs = rscnt.ExecuteReader()
+                        cmdOpen = rscnt
+                        rsOpen = rs
 
                         MyDataFeeSchedule = ""
                         ' Packet layout: the opening tag, then every field prefixed by a tab, then
@@ -83,6 +87,8 @@ Partial Module mdlGproc
                         Dim rscnt As New OleDbCommand(sSQLFSD, cnGlobal)
                         Dim rs As OleDbDataReader
                         rs = rscnt.ExecuteReader()
+                        cmdOpen = rscnt
+                        rsOpen = rs
 
                         MyDataFeeSchDetail = ""
 
@@ -198,6 +204,8 @@ Err_Renamed:
 Err_Exit:
 1000:
         On Error Resume Next
+        If Not rsOpen Is Nothing Then rsOpen.Close()
+        If Not cmdOpen Is Nothing Then cmdOpen.Dispose()
 
 
     End Sub
@@ -209,6 +217,8 @@ Err_Exit:
     ''' </summary>
     Public Sub fp_SendExpFeeSchedule(ByRef objProg As frmSendReceive)
 
+        Dim rsOpen As OleDbDataReader = Nothing
+        Dim cmdOpen As OleDbCommand = Nothing
         On Error GoTo Err_Renamed
 
         If frmMainUpdate.DefInstance.ChkProject.CheckState <> 1 Then
@@ -220,6 +230,8 @@ Err_Exit:
                         Dim rscnt As New OleDbCommand(sSqlEFSID, cnGlobal)
                         Dim rs As OleDbDataReader
                         rs = rscnt.ExecuteReader()
+                        cmdOpen = rscnt
+                        rsOpen = rs
 
                         MyDataEFeeSchedule = ""
                         MyDataEFeeSchedule = MyDataEFeeSchedule + "<EF>"
@@ -264,6 +276,8 @@ Err_Exit:
                         Dim rscnt As New OleDbCommand(sSqlEFSD, cnGlobal)
                         Dim rs As OleDbDataReader
                         rs = rscnt.ExecuteReader()
+                        cmdOpen = rscnt
+                        rsOpen = rs
 
                         MyDataEFeeSchDetail = ""
                         ' Each expense detail row has exactly fourteen fields in this order.
@@ -361,6 +375,8 @@ Err_Renamed:
 Err_Exit:
 1000:
         On Error Resume Next
+        If Not rsOpen Is Nothing Then rsOpen.Close()
+        If Not cmdOpen Is Nothing Then cmdOpen.Dispose()
 
 
     End Sub
