@@ -242,6 +242,9 @@ LocalError:
 LocalResume:
 1000:
         On Error Resume Next
+        If Not rsMyBudget Is Nothing Then rsMyBudget.Close()
+        If Not rsMyBudgetA Is Nothing Then rsMyBudgetA.Close()
+        If Not rsMyBudgetE Is Nothing Then rsMyBudgetE.Close()
 
     End Sub
 
@@ -355,6 +358,7 @@ LocalResume:
             ' Returns 1 with strResult emptied and the message plus stack trace in strErrMsg.
             strErrMsg = ex.Message & vbCrLf & "(" & ex.StackTrace & ")" & vbCrLf
             strResult = String.Empty
+            If Not objCon Is Nothing Then objCon.Close()
             Return 1
         Finally
             If Not objCmd Is Nothing Then
