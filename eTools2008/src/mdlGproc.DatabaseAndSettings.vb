@@ -96,8 +96,8 @@ Partial Module mdlGproc
 
         cmdTest = New OleDb.OleDbCommand
 
-        Call gp_cnGlobal(True)
 L0:
+        Call gp_cnGlobal(True)
         With cmdTest
             .Connection = cnGlobal
             .CommandType = CommandType.Text
@@ -173,6 +173,8 @@ L3:
                 gs_DBPassword = DoDecrypt(gs_DBPassword)
 
                 gs_ConnectString = "Provider=SQLOLEDB;Data Source=" & gs_ServerName & ";Initial Catalog=" & gs_InitialCatalog & ";User ID=" & gs_DBUserid & ";Password=" & gs_DBPassword
+                rsTest.Close()
+                cnt.Close()
                 GoTo L0
             Loop
             rsTest.Close()
