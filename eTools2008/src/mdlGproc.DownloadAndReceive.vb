@@ -53,7 +53,7 @@ Partial Module mdlGproc
             mail_connection.UseSSL = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "UsePOPSSL", "")
 
             If mail_connection.Connect() Then
-                frmNavigator.DefInstance.StatusStrip1.Items(0).Text = "Connected"
+                SetDownloadStatus("Connected")
                 ' SecureLogin is used when the server supports APOP, and the plain Login
                 ' otherwise.
                 If mail_connection.IsAPOPSupported Then
@@ -62,16 +62,20 @@ Partial Module mdlGproc
                     mail_connection.Login()
                 End If
             Else
-                frmNavigator.DefInstance.StatusStrip1.Items(0).Text = "Can't connect"
+                SetDownloadStatus("Can't connect")
             End If
 
-            frmNavigator.DefInstance.StatusStrip1.Items(0).Text = "eTools is searching for downloads..."
+            SetDownloadStatus("eTools is searching for downloads...")
             ' If the message list can't be read, the sub returns without the later prompts and
             ' leaves this status text showing.
             Try
                 mail_connection.QueryServer()
             Catch ex As Exception
-                frmNavigator.DefInstance.StatusStrip1.Items(0).Text = "Can't connect with the server..."
+                SetDownloadStatus("Can't connect with the server...")
+                Try
+                    mail_connection.Close()
+                Catch
+                End Try
                 Return
             End Try
 
@@ -133,7 +137,7 @@ Partial Module mdlGproc
                     If MessageBox.Show(strmessage, "eTools 2008", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
                         ' Exit Sub still runs the Finally block, which resets the cursor and the
                         ' status text.
-                        ReceiveData("Receive")
+                        frmNavigator.DefInstance.BeginInvoke(New MethodInvoker(AddressOf ShowReceiveTab))
                         Exit Sub
                     End If
                 Else
@@ -144,13 +148,29 @@ Partial Module mdlGproc
                 Exit Sub
             Finally
                 Cursor.Current = Cursors.Default
-                frmNavigator.DefInstance.StatusStrip1.Items(0).Text = ""
+                SetDownloadStatus("")
             End Try
 
         Catch excp As Exception
+            Try
+                If mail_connection IsNot Nothing Then mail_connection.Close()
+            Catch
+            End Try
             MessageBox.Show(excp.Message, "Download Error...")
         End Try
 
+    End Sub
+
+    Private Sub SetDownloadStatus(ByVal text As String)
+        If frmNavigator.DefInstance.InvokeRequired Then
+            frmNavigator.DefInstance.BeginInvoke(New Action(Of String)(AddressOf SetDownloadStatus), text)
+        Else
+            frmNavigator.DefInstance.StatusStrip1.Items(0).Text = text
+        End If
+    End Sub
+
+    Private Sub ShowReceiveTab()
+        ReceiveData("Receive")
     End Sub
 #End Region
 
