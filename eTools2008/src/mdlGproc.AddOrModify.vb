@@ -144,11 +144,11 @@ Partial Module mdlGproc
 
         ' The term is matched by name and the currency by country. The first match wins, and no
         ' match leaves TermID or CurrencyID unchanged.
-        lCExpense = g_dsTC.Tables("TERMS").Select("Name='" & MyDataArrayClient(pliIndex + 39).Trim & "'")
+        lCExpense = g_dsTC.Tables("TERMS").Select("Name='" & MyDataArrayClient(pliIndex + 39).Trim.Replace("'", "''") & "'")
         If lCExpense.Length > 0 Then
             ldrProject("TermID") = lCExpense(0)("TermID")
         End If
-        lCExpense = g_dsTC.Tables("CURRENCY").Select("Country='" & MyDataArrayClient(pliIndex + 40).Trim & "'")
+        lCExpense = g_dsTC.Tables("CURRENCY").Select("Country='" & MyDataArrayClient(pliIndex + 40).Trim.Replace("'", "''") & "'")
         If lCExpense.Length > 0 Then
             ldrProject("CurrencyID") = lCExpense(0)("CurrencyID")
         End If
