@@ -306,7 +306,7 @@ Partial Module mdlGproc
                     sSQLFSD = "SELECT * FROM FeeScheduleDetail where FSID IN"
                     sSQLFSD = sSQLFSD & "(" & ssql2 & ")ORDER BY FeeScheduleDetail.FSID;"
                     sSQLFSID2 = "SELECT * FROM FeeScheduleDetail where FSID IN"
-                    sSQLFSID2 = sSQLFSID2 & "(" & sWhere & ")ORDER BY FeeScheduleDetail.FSID;"
+                    sSQLFSID2 = sSQLFSID2 & "(" & ssql2.Replace("SELECT Project.FSID ", "SELECT Project.FSID2 ") & ")ORDER BY FeeScheduleDetail.FSID;"
                     ' This is the same 898-character cut as for FSID, so ssql3 must still carry
                     ' the full Project column list when it gets here.
                     ssql3 = Microsoft.VisualBasic.Right$(ssql3, Count - 898)
@@ -744,11 +744,15 @@ Partial Module mdlGproc
                         Else
                             sWhere = sWhere & "3)"
                         End If
-                        If sWhere_ <> "" Then
-                            sWhere_ = sWhere_ & " AND "
-                        End If
+                        If frmMainUpdate.DefInstance.ChkPCAct.Checked Then
+                            sWhere_ = Microsoft.VisualBasic.Left(sWhere_, sWhere_.Length - 1) & ",-1)"
+                        Else
+                            If sWhere_ <> "" Then
+                                sWhere_ = sWhere_ & " AND "
+                            End If
 
-                        sWhere_ = sWhere_ & "IsExpense  IN(-1)"
+                            sWhere_ = sWhere_ & "IsExpense  IN(-1)"
+                        End If
 
                     End If
                     If sWhere <> "" Then
