@@ -86,6 +86,7 @@ Partial Module mdlGproc
                                 cmdClientCount.Dispose()
                                 cmdClientCount = Nothing
                             Catch ex As Exception
+                                If Not rsClientContactCount Is Nothing AndAlso Not rsClientContactCount.IsClosed Then rsClientContactCount.Close()
                                 gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
                             End Try
                         End If
@@ -330,6 +331,8 @@ Partial Module mdlGproc
                                 cnFSD.Dispose()
                                 cnFSD = Nothing
                             Catch ex As Exception
+                                If Not rsFSPR Is Nothing AndAlso Not rsFSPR.IsClosed Then rsFSPR.Close()
+                                If Not rsFSD Is Nothing AndAlso Not rsFSD.IsClosed Then rsFSD.Close()
                                 gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
                             End Try
                         End If
@@ -371,6 +374,8 @@ Partial Module mdlGproc
                                 cmdEFSD = Nothing
 
                             Catch ex As Exception
+                                If Not rsEFSPR Is Nothing AndAlso Not rsEFSPR.IsClosed Then rsEFSPR.Close()
+                                If Not rsEFSD Is Nothing AndAlso Not rsEFSD.IsClosed Then rsEFSD.Close()
                                 gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
                             End Try
                         End If
@@ -424,6 +429,9 @@ Partial Module mdlGproc
                                 cmdBudgetE = Nothing
 
                             Catch ex As Exception
+                                If Not rsBudget Is Nothing AndAlso Not rsBudget.IsClosed Then rsBudget.Close()
+                                If Not rsBudgetA Is Nothing AndAlso Not rsBudgetA.IsClosed Then rsBudgetA.Close()
+                                If Not rsBudgetE Is Nothing AndAlso Not rsBudgetE.IsClosed Then rsBudgetE.Close()
                                 gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
                             End Try
                         End If
