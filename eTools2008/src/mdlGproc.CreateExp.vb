@@ -33,14 +33,14 @@ Partial Module mdlGproc
                 Exit Sub
             End If
             '-----------------------------------------------------------------------------
-            Dim dDate As String = Format(Now, "dd MMM yyy hhmmss")
+            Dim dDate As String = Format(Now, "dd MMM yyy HHmmss")
             ' This fallback keeps the file name from starting with a bare "_".
             If (IsDBNull(gs_UserID) OrElse gs_UserID = String.Empty) Then
                 gs_UserID = "SUPERVISOR"
             End If
 
             ' The leading backslash lets the name be appended straight to a folder path, for
-            ' example "\ADMIN_" followed by the "dd MMM yyy hhmmss" timestamp and ".el".
+            ' example "\ADMIN_" followed by the "dd MMM yyy HHmmss" timestamp and ".el".
             dDate = "\" & UCase(gs_UserID) & "_" & dDate & ".el"
 
             'Check email later checkbox. if checked show file location browse dialog.
@@ -247,17 +247,23 @@ Partial Module mdlGproc
             ' address.
             Dim MyArray() As String = Split(sSmtpEmailTo, ",")
             sSmtpEmailFrom = frmMainExpense.DefInstance.Txt_From.Text.Trim()
-            With msg
-                .From = New System.Net.Mail.MailAddress(sSmtpEmailFrom)
+            Try
+                With msg
+                    .From = New System.Net.Mail.MailAddress(sSmtpEmailFrom)
 
-                For intCnt As Integer = 0 To MyArray.Length - 1
-                    .To.Add(New System.Net.Mail.MailAddress(MyArray(intCnt)))
-                Next
+                    For intCnt As Integer = 0 To MyArray.Length - 1
+                        .To.Add(New System.Net.Mail.MailAddress(MyArray(intCnt)))
+                    Next
 
-                .Subject = frmMainExpense.DefInstance.Txt_Subj.Text.Trim()
-                .Body = s_MailBody
-                .Attachments.Add(att)
-            End With
+                    .Subject = frmMainExpense.DefInstance.Txt_Subj.Text.Trim()
+                    .Body = s_MailBody
+                    .Attachments.Add(att)
+                End With
+            Catch
+                att.Dispose()
+                Kill(s_path)
+                Throw
+            End Try
 
             strValue = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "Authenticate", "")
             ' The stored port, delivery method and credentials are applied only when
@@ -363,6 +369,7 @@ Partial Module mdlGproc
 
             Exit Sub
         Catch ex As Exception
+            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
         Finally
             ' This runs on every exit, including the early Exit Sub checks, and restores the
             ' navigator hidden during the export.

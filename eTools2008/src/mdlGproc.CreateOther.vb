@@ -53,7 +53,7 @@ Partial Module mdlGproc
             Dim sMes As String
             ' The timestamp to the second keeps repeated transfers by the same user from sharing a
             ' file name.
-            sMes = Format(Now, "dd MMM yyy hhmmss")
+            sMes = Format(Now, "dd MMM yyy HHmmss")
             If IsDBNull(gs_UserID) OrElse gs_UserID = String.Empty Then 'Added for 5.2.0
                 gs_UserID = "SUPERVISOR"
             End If
@@ -238,16 +238,22 @@ Partial Module mdlGproc
             ' MailAddress rejects with an exception.
             asSplit = Split(sTo, ",")
 
-            With eMail
-                .From = New MailAddress(sFrom)
-                Dim j As Integer
-                For j = 0 To asSplit.Length - 1
-                    .To.Add(New MailAddress(asSplit(j)))
-                Next
-                .Subject = frmMainUpdate.DefInstance.Txt_Subj.Text.Trim
-                .Body = sBody
-                .Attachments.Add(eMailAttach)
-            End With
+            Try
+                With eMail
+                    .From = New MailAddress(sFrom)
+                    Dim j As Integer
+                    For j = 0 To asSplit.Length - 1
+                        .To.Add(New MailAddress(asSplit(j)))
+                    Next
+                    .Subject = frmMainUpdate.DefInstance.Txt_Subj.Text.Trim
+                    .Body = sBody
+                    .Attachments.Add(eMailAttach)
+                End With
+            Catch
+                eMailAttach.Dispose()
+                Kill(FileName)
+                Throw
+            End Try
 
             ' Port, delivery and credential settings are applied only when Authenticate is stored
             ' as true; the server is read again below in any case. CBool throws on text that is
@@ -519,6 +525,8 @@ ErrHandler:
         ' Any other error reports the failure and clears the flag.
         fb_DataOK = False
         On Error Resume Next
+        If rsDb IsNot Nothing Then rsDb.Close()
+        If Rs IsNot Nothing Then Rs.Dispose()
     End Sub
 
 End Module

@@ -50,9 +50,7 @@ Partial Module mdlGproc
                 MessageBox.Show("Email From and To cannot be blank", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
-            ' hh is the 12-hour hour, so the file name does not distinguish morning from
-            ' afternoon.
-            sDateCreated = Format(Now(), "dd MMM yyy hhmmss")
+            sDateCreated = Format(Now(), "dd MMM yyy HHmmss")
 
             ' An empty user ID falls back to "SUPERVISOR", and that value also names the file.
             If IsDBNull(gs_UserID) = True OrElse gs_UserID = String.Empty Then
@@ -271,16 +269,22 @@ Partial Module mdlGproc
             ' The To box holds one or more comma-separated addresses, and each entry must parse as
             ' a MailAddress.
             sMailAddress = VB.Split(sTo, ",")
-            With oMsg
-                .From = New System.Net.Mail.MailAddress(sFrom)
+            Try
+                With oMsg
+                    .From = New System.Net.Mail.MailAddress(sFrom)
 
-                For iMail = 0 To sMailAddress.Length - 1
-                    .To.Add(New System.Net.Mail.MailAddress(sMailAddress(iMail)))
-                Next
-                .Subject = frmMaintime.DefInstance.Txt_Subj.Text.Trim()
-                .Body = sTEdesc
-                .Attachments.Add(atch)
-            End With
+                    For iMail = 0 To sMailAddress.Length - 1
+                        .To.Add(New System.Net.Mail.MailAddress(sMailAddress(iMail)))
+                    Next
+                    .Subject = frmMaintime.DefInstance.Txt_Subj.Text.Trim()
+                    .Body = sTEdesc
+                    .Attachments.Add(atch)
+                End With
+            Catch
+                atch.Dispose()
+                Kill(sSQLCheck)
+                Throw
+            End Try
             strSendFile = gf_GetRegSetting(gs_BQKey, "frmEmailSettings", "Authenticate", "")
             ' Host, port, delivery method and credentials are applied only when the Authenticate
             ' setting is true. SSL and the server are read again below regardless of that setting.
@@ -388,7 +392,7 @@ Partial Module mdlGproc
 
 
         Catch ex As Exception
-
+            gp_ExceptionHandler(ex, False, "BillQuick eTools 2008")
         Finally
             frmProgress.Close()
             frmNavigator.DefInstance.Visible = True
