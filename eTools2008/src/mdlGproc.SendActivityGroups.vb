@@ -29,6 +29,8 @@ Partial Module mdlGproc
     ''' </summary>
     Public Sub fp_SendActGrp(ByRef objProg As frmSendReceive)
         On Error GoTo PROC_ERR
+        Dim MyACCmd As OleDbCommand = Nothing
+        Dim MyACData As OleDbDataReader = Nothing
 
         If Not frmMainUpdate.DefInstance.ChkActivity.CheckState = CheckState.Checked Then
             iagCount = 0
@@ -107,8 +109,6 @@ Partial Module mdlGproc
                 If Not sSQLAc = "" And frmMainUpdate.DefInstance.ChkActivity.CheckState = CheckState.Unchecked Then
                     If rsACCount > 0 Then
                         iCount = 0
-                        Dim MyACCmd As OleDbCommand
-                        Dim MyACData As OleDbDataReader
                         MyACCmd = New OleDbCommand(sSQLAc, cnGlobal)
                         MyACData = MyACCmd.ExecuteReader
 
@@ -199,6 +199,8 @@ PROC_ERR:
         MsgBox("Error number " & Err.Number & " Occurred in sending Activity Group Information. ", MsgBoxStyle.OkOnly, "Error")
         fb_DataOK = False
         On Error Resume Next
+        If Not MyACData Is Nothing Then MyACData.Close()
+        If Not MyACCmd Is Nothing Then MyACCmd.Dispose()
     End Sub
     
  
