@@ -14,6 +14,10 @@ Partial Module mdlGproc
     ''' finish or a skip, and False after an error.
     ''' </summary>
     Public Sub fp_SendEmpOrVenGrp(ByRef objProg As frmSendReceive)
+        Dim EmpOrVenGrpCmd As OleDbCommand = Nothing
+        Dim EmpOrVenGrpReader As OleDbDataReader = Nothing
+        Dim EmpVenCmd As OleDbCommand = Nothing
+        Dim EmpVenReader As OleDbDataReader = Nothing
         On Error GoTo ErrHandler
         ' A checked ChkEmpVen skips all three sections and still reports success through
         ' fb_DataOK.
@@ -25,8 +29,6 @@ Partial Module mdlGproc
                 ' text. When it is zero, a section is skipped even if its query string is set.
                 If rsEVCount > 0 Then
                     iCount = 0
-                    Dim EmpOrVenGrpCmd As OleDbCommand
-                    Dim EmpOrVenGrpReader As OleDbDataReader
                     EmpOrVenGrpCmd = New OleDbCommand(sSQLEGID, cnGlobal)
                     EmpOrVenGrpReader = EmpOrVenGrpCmd.ExecuteReader
                     MyDataEmpOrVenGrp = ""
@@ -62,8 +64,6 @@ Partial Module mdlGproc
             If sSQLEGD <> "" Then
                 If rsEVCount > 0 Then
                     iCount = 0
-                    Dim EmpOrVenGrpCmd As OleDbCommand
-                    Dim EmpOrVenGrpReader As OleDbDataReader
                     EmpOrVenGrpCmd = New OleDbCommand(sSQLEGD, cnGlobal)
                     EmpOrVenGrpReader = EmpOrVenGrpCmd.ExecuteReader
                     MyDataEmpGrpDet = ""
@@ -94,8 +94,6 @@ Partial Module mdlGproc
             If sSQLEV <> "" And .ChkEmpVen.CheckState = 0 Then
                 If rsEVCount > 0 Then
                     iCount = 0
-                    Dim EmpVenCmd As OleDbCommand
-                    Dim EmpVenReader As OleDbDataReader
                     EmpVenCmd = New OleDbCommand(sSQLEV, cnGlobal)
                     EmpVenReader = EmpVenCmd.ExecuteReader
                     MyDataEmpVen = ""
@@ -231,6 +229,10 @@ ErrHandler:
         MsgBox("Error number " & Err.Number & " Occurred in sending Employee Group Information. ", MsgBoxStyle.OkOnly, "Error")
         fb_DataOK = False
         On Error Resume Next
+        If Not EmpOrVenGrpReader Is Nothing Then EmpOrVenGrpReader.Close()
+        If Not EmpVenReader Is Nothing Then EmpVenReader.Close()
+        If Not EmpOrVenGrpCmd Is Nothing Then EmpOrVenGrpCmd.Dispose()
+        If Not EmpVenCmd Is Nothing Then EmpVenCmd.Dispose()
 
     End Sub
 End Module
