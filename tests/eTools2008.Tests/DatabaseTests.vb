@@ -19,6 +19,13 @@ Public Class DatabaseTests
             cnGlobal.Close()
             Assert.Equal(CShort(0), gf_checkversion2(file))
             Assert.Contains(boxes.Texts, Function(t) t.Contains("8.00"))
+
+            ' A file that cannot be opened is reported once, and the check ends.
+            Dim missing As String = Path.Combine(Path.GetTempPath(), "etools-missing", "company.mdb")
+            boxes.Texts.Clear()
+            Dim check As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() CheckPassword(missing, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & missing))
+            Assert.True(check.Wait(10000))
+            Assert.Contains("Could not find file", boxes.Texts.Single())
         End Using
     End Sub
 

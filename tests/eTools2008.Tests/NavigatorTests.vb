@@ -172,18 +172,21 @@ Public Class NavigatorTests
     <Fact>
     Public Sub CheckForUpdatesCopiesANewerUpdateAndMarksItToRun()
         Dim copied As String = Path.Combine(Application.StartupPath, "eToolsUpdate.exe")
-        gs_AutoUpdateFolder = UpdateFolder(+1)
-        gf_SaveRegSetting(gs_BQKey, "GENERAL", "RunUpdate", "0")
-        Try
-            Using boxes As New MessageBoxes
-                ClickMenu("mnuCheckUpdates")
-                Assert.Equal({"Message: Download from Network completed successfully!"}, boxes.Texts)
-            End Using
-            Assert.Equal("update", IO.File.ReadAllText(copied))
-            Assert.Equal("1", gf_GetRegSetting(gs_BQKey, "GENERAL", "RunUpdate", "0"))
-        Finally
-            IO.File.Delete(copied)
-        End Try
+        ' A newer build, and a newer minor version whose build number is below this one's.
+        For Each folder As String In {UpdateFolder(+1), UpdateFolder(-VersionParts()(2), +1)}
+            gs_AutoUpdateFolder = folder
+            gf_SaveRegSetting(gs_BQKey, "GENERAL", "RunUpdate", "0")
+            Try
+                Using boxes As New MessageBoxes
+                    ClickMenu("mnuCheckUpdates")
+                    Assert.Equal({"Message: Download from Network completed successfully!"}, boxes.Texts)
+                End Using
+                Assert.Equal("update", IO.File.ReadAllText(copied))
+                Assert.Equal("1", gf_GetRegSetting(gs_BQKey, "GENERAL", "RunUpdate", "0"))
+            Finally
+                IO.File.Delete(copied)
+            End Try
+        Next
     End Sub
 
     <Fact>
@@ -254,13 +257,13 @@ Public Class NavigatorTests
     ''' <summary>
     ''' An update folder: eToolsUpdate.exe, and eTools2008Updates.txt (a name line, then its value
     ''' line, as gp_GetUpdates reads them) offering this version with the patch number moved by
-    ''' patchStep.
+    ''' patchStep and the minor number by minorStep.
     ''' </summary>
-    Private Shared Function UpdateFolder(ByVal patchStep As Integer) As String
+    Private Shared Function UpdateFolder(ByVal patchStep As Integer, Optional ByVal minorStep As Integer = 0) As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "update-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim v As Integer() = VersionParts()
-        Dim values As String() = {v(0), v(1), v(2) + patchStep, "http://updates.invalid/eToolsUpdate.exe", "0", v(0), v(1), "", _
+        Dim values As String() = {v(0), v(1) + minorStep, v(2) + patchStep, "http://updates.invalid/eToolsUpdate.exe", "0", v(0), v(1), "", _
                                   "http://updates.invalid/changes.txt", "New features", "Fixes", "Enhancements"}
         IO.File.WriteAllText(Path.Combine(folder, "eTools2008Updates.txt"), String.Concat(values.Select(Function(value, i) "Line" & i & vbCrLf & value & vbCrLf)))
         IO.File.WriteAllText(Path.Combine(folder, "eToolsUpdate.exe"), "update")

@@ -202,6 +202,16 @@ Public Class ReceiveTests
             screen.File1.SetSelected(screen.File1.Items.IndexOf("bad.ot"), True)
             screen.cmdDelete.PerformClick()
             Assert.False(IO.File.Exists(Path.Combine(inbox, "bad.te")) Or IO.File.Exists(Path.Combine(inbox, "bad.ot")))
+
+            ' A file of project control alone is received and marked, not called corrupt.
+            Dim pc As String = Path.Combine(inbox, "pc.ot")
+            IO.File.WriteAllText(pc, "eUpdate" & vbTab & "1" & vbTab & "END OF HEADER DATA" & vbCrLf & vbTab & "<PC>" & vbTab & G & "07" & vbTab & "P1" & vbTab & "2" & vbTab & "A1" & vbTab & "<PC/>")
+            boxes.Texts.Clear()
+            boxes.Answer = DialogResult.No
+            ReceiveFiles(screen, pc)
+            Assert.Equal("A1", RunSql(receiver, "SELECT ControlID FROM ProjectControl;"))
+            Assert.EndsWith("FILE PREVIOUSLY IMPORTED", IO.File.ReadAllText(pc))
+            Assert.DoesNotContain(boxes.Texts, Function(t) t.Contains("valid data"))
             screen.cmdClose.PerformClick()
         End Using
     End Sub

@@ -142,14 +142,20 @@ Public Class SendTests
             "INSERT INTO Employee (EmployeeID, IsSub) VALUES ('E1', 0), ('V1', -1), ('V2', -1);" & _
             "INSERT INTO Client (ClientID) VALUES ('C1'), ('C2'), ('C3'), ('C4');" & _
             "INSERT INTO Activity (ActivityID, ActivityBillable) VALUES ('A1', -1), ('A2', 0);" & _
-            "INSERT INTO Expense (ExpID) VALUES ('X1');")
+            "INSERT INTO Expense (ExpID) VALUES ('X1');" & _
+            "INSERT INTO ProjectControl (ProjectControlID, ProjectID, ControlType, ControlID) VALUES ('" & G & "5', 'P1', 2, 'A1'), ('" & G & "6', 'P1', 3, 'X1'), ('" & G & "7', 'P2', 2, 'A1');" & _
+            "WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 102) INSERT INTO EmployeeProjectData (LineID, EmployeeID, ProjectID, ID, Units, IsExpense) " & _
+            "SELECT printf('00000000-0000-0000-0000-%012d', i + 100), 'E1', 'P1', 'A1', 1, 0 FROM n;" & _
+            "INSERT INTO EmployeeProjectData (LineID, EmployeeID, ProjectID, ID, Units, IsExpense) VALUES ('" & G & "8', 'E1', 'P1', 'X1', 2, -1), ('" & G & "9', 'E1', 'P2', 'A1', 3, 0);")
         Using boxes As New MessageBoxes
             OpenNavigator(file)
-            ' Vendors only, from V2; billable activities; expenses counted, then set to "Do not send";
-            ' clients counted, then C2 to C3 picked: the file follows the screen.
+            ' Vendors only, V2 typed as the start alone; billable activities; expenses counted, then
+            ' set to "Do not send"; clients counted, then C2 to C3 picked; project control of P1 for
+            ' activities and expenses, with its 103 allocated items: the file follows the screen.
             ClickMenu("mnuSendVendors")
             Dim form As frmMainUpdate = frmMainUpdate.DefInstance
-            form.OptFromEmployee.Checked = True : form.cmbemployee1.Text = "V2" : form.cmbemployee2.Text = "V9"
+            form.cmbemployee1.Text = "V2"
+            GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.cmbemployee1, {EventArgs.Empty})
             form.cmdRefresh.PerformClick()
             form.UltraTabControl1.Tabs("Activity Codes").Selected = True
             form.OptActivityB.Checked = True
@@ -163,10 +169,16 @@ Public Class SendTests
             Assert.Equal(" Selected Records = 4", form.lblClient.Text)
             Pick(form.cmbclient1, "C2")
             Pick(form.cmbclient2, "C3")
+            form.UltraTabControl1.Tabs("Project Control").Selected = True
+            form.OptFromprojectctn.Checked = True : form.cmbProjctn1.Text = "P1" : form.cmbProjctn2.Text = "P1"
+            form.ChkPCAct.Checked = True : form.ChkPCExp.Checked = True
+            form.cmdRefresh.PerformClick()
 
             Dim lines() As String = SaveLater(form, ".ot")
-            Assert.Equal(New String() {"<EV> V2 53", "<C> C2 68", "<A> A1 17"}, Sections(lines))
+            Assert.Equal(New String() {"<EV> V2 53", "<C> C2 68", "<A> A1 17", "<PC> " & G & "5 8"}, Sections(lines))
             Assert.Equal("C3", lines(2).Split(CChar(vbTab))(2 + 34))
+            Dim pc() As String = lines(4).Split(CChar(vbTab))
+            Assert.Equal(103 * 6, Array.IndexOf(pc, "<AI/>") - Array.IndexOf(pc, "<AI>") - 1)
             form.cmdclose.PerformClick()
             Assert.Equal(New String() {"Message"}, Captions(boxes))
         End Using

@@ -54,10 +54,14 @@ Public Class StartTests
                 Sub() Assert.Equal("", wizard.TxtLicenceKey.Text),
                 Sub()
                     wizard.txtSSendFrom.Text = "office@example.com"
-                    wizard.txtSMTPServer.Text = "mail.example.com"
+                    ' Nothing listens for mail on this machine, so the data file's mail fails.
+                    wizard.txtSMTPServer.Text = "127.0.0.1"
                 End Sub,
                 Sub() wizard.cmbDelivery.Text = "Network",
-                Sub() wizard.optmailno.Checked = True,
+                Sub()
+                    wizard.optmailyes.Checked = True
+                    wizard.txtDBEmailTo.Text = "office@example.com"
+                End Sub,
                 Sub()
                     wizard.txtPOPServer.Text = "pop.example.com"
                     wizard.txtUserName.Text = "field"
@@ -76,8 +80,14 @@ Public Class StartTests
             wizard.btnFinish.PerformClick()
             Application.DoEvents()
             Assert.True(wizard.IsDisposed)
-            ' No employee uses the product yet: the offer to assign users is declined.
-            Assert.Contains("Would you like to assign users now?", boxes.Texts.Single())
+            ' No employee uses the product yet: the offer to assign users is declined. The data
+            ' file's mail, sent meanwhile, reports its failure.
+            Dim until As Date = Now.AddSeconds(10)
+            Do While boxes.Texts.Count < 2 AndAlso Now < until
+                Threading.Thread.Sleep(20)
+            Loop
+            Assert.Contains(boxes.Texts, Function(t) t.Contains("Would you like to assign users now?"))
+            Assert.Contains(boxes.Texts, Function(t) t.StartsWith("DataFile Not Sent!"))
         End Using
         Assert.Equal({"Welcome", "BQDB", "DBName", "CoName", "LicReg", "SendData", "SMTPSettings", "DistDF", "ReceiveData", "AutoEmail", "AutoUpdate", "Finish"}, pages)
         ' The password file is made beside the company file.
@@ -86,7 +96,7 @@ Public Class StartTests
         Assert.Equal("JET", gf_GetfromReg(ProgramKey, "DataProvider"))
         Assert.Equal("1", gf_GetRegSetting("ET90", "GENERAL", "Load_Wizard", "0"))
         Assert.Equal("office@example.com", gf_GetRegSetting("ET90", "GENERAL", "txtSSendFrom", ""))
-        Assert.Equal("mail.example.com|pop.example.com|Network|field|field@example.com|30", String.Join("|",
+        Assert.Equal("127.0.0.1|pop.example.com|Network|field|field@example.com|30", String.Join("|",
             gf_GetRegSetting("ET90", "frmEmailSettings", "SMTPServer", ""), gf_GetRegSetting("ET90", "frmEmailSettings", "POPServer", ""),
             gf_GetRegSetting("ET90", "frmEmailSettings", "DeliveryMethod", ""), gf_GetRegSetting("ET90", "frmEmailSettings", "POPUserName", ""),
             gf_GetRegSetting("ET90", "frmEmailSettings", "EmailFrom", ""), gf_GetRegSetting("ET90", "FrmStartUp", "NotifyMinutes", "")))
