@@ -385,7 +385,7 @@ Public Class frmNavigator
                     Msg = Msg & " eTool attachment files? "
                     Dim response As Integer
                     response = MsgBox(Msg, vbQuestion + vbYesNo, "eTools Download Reminder...")
-                    If response = 6 Then ReceiveData("Download", True)
+                    If response = MsgBoxResult.Yes Then ReceiveData("Download", True)
                 Else
                     ReceiveData("Download", True)
                 End If
@@ -453,7 +453,7 @@ Public Class frmNavigator
                 Msg = " Reminder: Do you want to check your mail, for" & vbLf
                 Msg = Msg & " eTool attachment files? "
                 response = MsgBox(Msg, vbQuestion + vbYesNo, "eTools Message")
-                If response = 6 Then ReceiveData("Download", False)
+                If response = MsgBoxResult.Yes Then ReceiveData("Download", False)
             Else
                 ReceiveData("Download", False)
             End If
@@ -524,7 +524,7 @@ Public Class frmNavigator
                     Msg = " Reminder: Do you want to check your mail, for" & vbLf
                     Msg = Msg & " eTool attachment files? "
                     response = MsgBox(Msg, vbQuestion + vbYesNo, "Email Reminder")
-                    If response = 6 Then ReceiveData("Download", False)
+                    If response = MsgBoxResult.Yes Then ReceiveData("Download", False)
                     Cursor.Current = Cursors.Default
                     fv_lastQueryTime = Now
                 Else
