@@ -100,7 +100,7 @@ Partial Friend Module mdlGproc
 
                             iCount = CShort(iCount + 1)
                             objProg.UltraLabel1.Text = "Writing Project Control " & CStr(iCount) & " of " & rsPCCount
-                            objProg.UltraProgressBar1.Value = Math.Min(CInt(iCount), objProg.UltraProgressBar1.Maximum)
+                            objProg.UltraProgressBar1.Value = Math.Min(iCount, objProg.UltraProgressBar1.Maximum)
 
                             objProg.Refresh()
                             System.Windows.Forms.Application.DoEvents()
