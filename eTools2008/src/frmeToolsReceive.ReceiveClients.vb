@@ -298,10 +298,10 @@ Partial Public Class frmeToolsReceive
                                 lo_FindRow(0)("NoTax") = 0
 
                                 If MyDataArrayClient(li_StartRecLoop + 32).Trim.Length > 0 Then
-                                    lo_FindRow(0)("ClientMemo") = MyDataArrayClient(li_StartRecLoop + 32).Replace("'", "''") & ""
+                                    lo_FindRow(0)("ClientMemo") = MyDataArrayClient(li_StartRecLoop + 32) & ""
                                 End If
                                 If MyDataArrayClient(li_StartRecLoop + 33).Trim.Length > 0 Then
-                                    lo_FindRow(0)("MessageOnInvoice") = MyDataArrayClient(li_StartRecLoop + 33).Replace("'", "''") & ""
+                                    lo_FindRow(0)("MessageOnInvoice") = MyDataArrayClient(li_StartRecLoop + 33) & ""
                                 End If
                                 lo_FindRow(0).EndEdit()
                                 ' This clears only the array slot; the row itself stays in the
@@ -436,10 +436,10 @@ Partial Public Class frmeToolsReceive
                             lo_NewClient("NoTax") = 0
 
                             If MyDataArrayClient(li_StartRecLoop + 32).Trim.Length > 0 Then
-                                lo_NewClient("ClientMemo") = MyDataArrayClient(li_StartRecLoop + 32).Replace("'", "''") & ""
+                                lo_NewClient("ClientMemo") = MyDataArrayClient(li_StartRecLoop + 32) & ""
                             End If
                             If MyDataArrayClient(li_StartRecLoop + 33).Trim.Length > 0 Then
-                                lo_NewClient("MessageOnInvoice") = MyDataArrayClient(li_StartRecLoop + 33).Replace("'", "''") & ""
+                                lo_NewClient("MessageOnInvoice") = MyDataArrayClient(li_StartRecLoop + 33) & ""
                             End If
                             ' The new row goes into the same table the duplicate search reads. A
                             ' ClientID repeated later in the same batch is therefore handled as a

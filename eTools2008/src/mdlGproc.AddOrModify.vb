@@ -163,16 +163,16 @@ Partial Module mdlGproc
         ldrProject("NoTax") = 0
         ldrProject("StopatCtrlHrs") = 0
 
-        ' The memo and several fields below keep the untrimmed text with single quotes doubled, so
-        ' O'Neil is stored as O''Neil.
+        ' The memo and several fields below keep the untrimmed text as it was sent, so O'Neil is
+        ' stored as O'Neil.
         If MyDataArrayClient(pliIndex + 41).Trim & "" <> "" Then
-            ldrProject("ProjectMemo") = MyDataArrayClient(pliIndex + 41).Replace("'", "''")
+            ldrProject("ProjectMemo") = MyDataArrayClient(pliIndex + 41)
         End If
         If MyDataArrayClient(pliIndex + 42).Trim & "" <> "" Then
-            ldrProject("ContractLaborAmount") = MyDataArrayClient(pliIndex + 42).Replace("'", "''")
+            ldrProject("ContractLaborAmount") = MyDataArrayClient(pliIndex + 42)
         End If
         If MyDataArrayClient(pliIndex + 43).Trim & "" <> "" Then
-            ldrProject("ContractExpAmount") = MyDataArrayClient(pliIndex + 43).Replace("'", "''")
+            ldrProject("ContractExpAmount") = MyDataArrayClient(pliIndex + 43)
         End If
         If MyDataArrayClient(pliIndex + 44).Trim & "" <> "" Then
             ' Quotes and commas are removed here, not doubled, so Cote d'Ivoire is stored as Cote
@@ -186,31 +186,31 @@ Partial Module mdlGproc
         End If
         'WO#13393 Adding Custom Fields
         If MyDataArrayClient(pliIndex + 47).Trim & "" <> "" Then
-            ldrProject("ProjectOther1") = MyDataArrayClient(pliIndex + 47).Replace("'", "''")
+            ldrProject("ProjectOther1") = MyDataArrayClient(pliIndex + 47)
         End If
         If MyDataArrayClient(pliIndex + 48).Trim & "" <> "" Then
-            ldrProject("ProjectOther2") = MyDataArrayClient(pliIndex + 48).Replace("'", "''")
+            ldrProject("ProjectOther2") = MyDataArrayClient(pliIndex + 48)
         End If
         If MyDataArrayClient(pliIndex + 49).Trim & "" <> "" Then
-            ldrProject("ProjectOther3") = MyDataArrayClient(pliIndex + 49).Replace("'", "''")
+            ldrProject("ProjectOther3") = MyDataArrayClient(pliIndex + 49)
         End If
         If MyDataArrayClient(pliIndex + 50).Trim & "" <> "" Then
-            ldrProject("ProjectOther4") = MyDataArrayClient(pliIndex + 50).Replace("'", "''")
+            ldrProject("ProjectOther4") = MyDataArrayClient(pliIndex + 50)
         End If
         If MyDataArrayClient(pliIndex + 51).Trim & "" <> "" Then
-            ldrProject("ProjectOther5") = MyDataArrayClient(pliIndex + 51).Replace("'", "''")
+            ldrProject("ProjectOther5") = MyDataArrayClient(pliIndex + 51)
         End If
         If MyDataArrayClient(pliIndex + 52).Trim & "" <> "" Then
-            ldrProject("ProjectPONum") = MyDataArrayClient(pliIndex + 52).Replace("'", "''")
+            ldrProject("ProjectPONum") = MyDataArrayClient(pliIndex + 52)
         End If
         If MyDataArrayClient(pliIndex + 53).Trim & "" <> "" Then
-            ldrProject("DueDate") = MyDataArrayClient(pliIndex + 53).Replace("'", "''")
+            ldrProject("DueDate") = MyDataArrayClient(pliIndex + 53)
         End If
         If MyDataArrayClient(pliIndex + 54).Trim & "" <> "" Then
-            ldrProject("ProjectBillSchedFreq") = MyDataArrayClient(pliIndex + 54).Replace("'", "''")
+            ldrProject("ProjectBillSchedFreq") = MyDataArrayClient(pliIndex + 54)
         End If
         If MyDataArrayClient(pliIndex + 55).Trim & "" <> "" Then
-            ldrProject("ProjectBillSchedRecurrAmt") = MyDataArrayClient(pliIndex + 55).Replace("'", "''")
+            ldrProject("ProjectBillSchedRecurrAmt") = MyDataArrayClient(pliIndex + 55)
         End If
         If MyDataArrayClient(pliIndex + 56).Trim & "" <> "" Then
             ldrProject("DelayFSTriggerType") = Convert.ToDouble(MyDataArrayClient(pliIndex + 56))
@@ -219,7 +219,7 @@ Partial Module mdlGproc
             ldrProject("DelayFSTriggerValue") = Convert.ToDouble(MyDataArrayClient(pliIndex + 57))
         End If
         If MyDataArrayClient(pliIndex + 58).Trim & "" <> "" Then
-            ldrProject("MessageOnInvoice") = MyDataArrayClient(pliIndex + 58).Replace("'", "''")
+            ldrProject("MessageOnInvoice") = MyDataArrayClient(pliIndex + 58)
         End If
 
         ldrProject.EndEdit()
