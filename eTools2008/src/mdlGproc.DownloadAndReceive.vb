@@ -325,8 +325,9 @@ Partial Module mdlGproc
 
     ''' <summary>
     ''' Adds an employee row with placeholder values for the given ID and saves it through the
-    ''' adapter. A row is created only when pOperation is "ADD" in any letter case. Errors reach the
-    ''' caller as exceptions; otherwise "SUCCESS" is always returned.
+    ''' adapter. A row is created only when pOperation is "ADD" in any letter case; any other
+    ''' operation gives the placeholder values to the row of this ID that the table holds. Errors
+    ''' reach the caller as exceptions; otherwise "SUCCESS" is always returned.
     ''' </summary>
     Function gf_AddOrModifyEmployee(ByVal pOperation As String, _
                                     ByVal pdsEmployee As DataSet, _
@@ -338,6 +339,8 @@ Partial Module mdlGproc
 
         If pOperation.ToUpper = "ADD" Then
             drEmployee = pdsEmployee.Tables("Employee").NewRow
+        Else
+            drEmployee = pdsEmployee.Tables("Employee").Select("EmployeeID='" & plsEmployeeID.Trim.Replace("'", "''") & "'")(0)
         End If
 
         With drEmployee
@@ -398,6 +401,8 @@ Partial Module mdlGproc
 
         If pOperation.ToUpper = "ADD" Then
             drClient = pdsClient.Tables("Client2").NewRow
+        Else
+            drClient = pdsClient.Tables("Client2").Select("ClientID='" & plsClientID.Trim.Replace("'", "''") & "'")(0)
         End If
 
         With drClient

@@ -56,7 +56,8 @@ Public Class DatabaseTests
     Public Sub AdapterWithCommandBuilderInsertsAndUpdatesRows()
         Dim file As String = MakeCompanyFile( _
             "INSERT INTO BudgetActivity (BAID, BudgetID, EmployeeID, BADescription, BARate, BAHours) " & _
-            "VALUES ('11111111-2222-3333-4444-555555555555', 'B1', 'E1', 'Design', 50, 10);")
+            "VALUES ('11111111-2222-3333-4444-555555555555', 'B1', 'E1', 'Design', 50, 10);" & _
+            "INSERT INTO Employee (EmployeeID, EmpFName) VALUES ('E1', 'Ann'); INSERT INTO Client (ClientID, ClientCompany) VALUES ('C1', 'Acme');")
         Dim data() As String = { _
             "aaaaaaaa-bbbb-cccc-dddd-eeeeeeeeeeee", "B1", "E2", "Drafting", "40", "5", "", "", "", "", "", _
             "11111111-2222-3333-4444-555555555555", "B1", "", "", "60", "", "", "", "", "", ""}
@@ -72,11 +73,22 @@ Public Class DatabaseTests
                 Dim found() As DataRow = ds.Tables("BudgetA").Select("BAID='" & data(j) & "'")
                 gf_AddOrModifyBudgetActivity(If(found.Length > 0, "MODIFY", "ADD"), ds, adapter, data, data(j), j)
             Next
+            ' An employee and a client that exist are given the placeholder values.
+            Dim employees As Common.DbDataAdapter = Activator.CreateInstance(adapter.GetType(), "SELECT * FROM Employee;", cnGlobal)
+            Activator.CreateInstance(program.GetType("System.Data.OleDb.OleDbCommandBuilder"), employees)
+            employees.Fill(ds, "Employee")
+            gf_AddOrModifyEmployee("MODIFY", ds, employees, "E1")
+            Dim clients As Common.DbDataAdapter = Activator.CreateInstance(adapter.GetType(), "SELECT * FROM Client;", cnGlobal)
+            Activator.CreateInstance(program.GetType("System.Data.OleDb.OleDbCommandBuilder"), clients)
+            clients.Fill(ds, "Client2")
+            gf_AddOrModifyClient("MODIFY", ds, clients, "C1")
             Assert.Empty(boxes.Texts)
         End Using
         Assert.Equal("11111111-2222-3333-4444-555555555555|E1|Design|60.0|10.0" & vbLf & _
                      "aaaaaaaa-bbbb-cccc-dddd-eeeeeeeeeeee|E2|Drafting|40.0|5.0", _
                      RunSql(file, "SELECT BAID, EmployeeID, BADescription, BARate, BAHours FROM BudgetActivity ORDER BY BAID;"))
+        Assert.Equal("E1|Please Complete" & vbLf & "C1|eProject created this temp client", _
+                     RunSql(file, "SELECT EmployeeID, EmpFName FROM Employee; SELECT ClientID, ClientCompany FROM Client;"))
     End Sub
 
     <Fact>
