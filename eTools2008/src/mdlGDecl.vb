@@ -52,7 +52,7 @@ Module mdlGDecl
 	Public fi_ForceLogin As Integer
 	Public gs_CoName As String
 	
-	Public Declare Function SetUnhandledExceptionFilter Lib "kernel32" (ByVal lpTopLevelExceptionFilter As Long) As Long
+	Public Declare Function SetUnhandledExceptionFilter Lib "kernel32" (ByVal lpTopLevelExceptionFilter As IntPtr) As IntPtr
 	'CopyFile as kernel32 gives it (non-zero once copied), over IO.File.Copy, which works on every platform
 	Public Function CopyFile(ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal bFailIfExists As Long) As Long
 		IO.File.Copy(lpExistingFileName, lpNewFileName, bFailIfExists = 0)
