@@ -287,10 +287,10 @@ Partial Public Class frmeToolsReceive
                                     lo_FindRow(0)("CurrencyID") = lo_SelectClient(0)("CurrencyID")
                                 End If
 
-                                If MyDataArrayClient(li_StartRecLoop + 30) & ("".Trim.Length) > 0 Then
+                                If MyDataArrayClient(li_StartRecLoop + 30).Trim.Length > 0 Then
                                     lo_FindRow(0)("MainServiceTax") = Convert.ToDouble(MyDataArrayClient(li_StartRecLoop + 30) & "")
                                 End If
-                                If MyDataArrayClient(li_StartRecLoop + 31) & ("".Trim.Length) > 0 Then
+                                If MyDataArrayClient(li_StartRecLoop + 31).Trim.Length > 0 Then
                                     lo_FindRow(0)("MainExpenseTax") = Convert.ToDouble(MyDataArrayClient(li_StartRecLoop + 31) & "")
                                 End If
                                 ' NoTax is always reset to 0 for received clients, on overwrite as
@@ -427,10 +427,10 @@ Partial Public Class frmeToolsReceive
                                 lo_NewClient("CurrencyID") = lo_SelectClient(0)("CurrencyID")
                             End If
 
-                            If MyDataArrayClient(li_StartRecLoop + 30) & ("".Trim.Length) > 0 Then
+                            If MyDataArrayClient(li_StartRecLoop + 30).Trim.Length > 0 Then
                                 lo_NewClient("MainServiceTax") = Convert.ToDouble(MyDataArrayClient(li_StartRecLoop + 30) & "")
                             End If
-                            If MyDataArrayClient(li_StartRecLoop + 31) & ("".Trim.Length) > 0 Then
+                            If MyDataArrayClient(li_StartRecLoop + 31).Trim.Length > 0 Then
                                 lo_NewClient("MainExpenseTax") = Convert.ToDouble(MyDataArrayClient(li_StartRecLoop + 31) & "")
                             End If
                             lo_NewClient("NoTax") = 0

@@ -75,7 +75,7 @@ Public Class ReceiveTests
             "INSERT INTO EmployeeGroup (EGID, EGName) VALUES ('EG1', 'Staff');" & _
             "INSERT INTO EmployeeGroupDetail (EGDetailID, EmployeeID, EGID) VALUES ('" & G & "01', 'E1', 'EG1');" & _
             "INSERT INTO TermsTable VALUES ('" & G & "02', 'Net 30', '30');" & _
-            "INSERT INTO Client (ClientID, ClientCompany, TermID, ClientMemo) VALUES ('C1', 'Acme', '" & G & "02', 'Ann''s client');" & _
+            "INSERT INTO Client (ClientID, ClientCompany, TermID, ClientMemo, MainServiceTax) VALUES ('C1', 'Acme', '" & G & "02', 'Ann''s client', 0);" & _
             "INSERT INTO ClientContact (CliConID, ClientID, CliConLName) VALUES ('CC1', 'C1', 'Day');" & _
             "INSERT INTO Project (ProjectID, ClientID, ProjectStatus, FSID, FSExpID, BudgetID, ProjectMemo) VALUES ('P1', 'C1', 'Active', 'FS1', 'EFS1', 'B1', 'O''Neil''s');" & _
             "INSERT INTO FeeSchedule (FSID, FSName) VALUES ('FS1', 'Standard');" & _
@@ -118,14 +118,14 @@ Public Class ReceiveTests
             ReceiveFiles(screen, files.ToArray())
             Dim query As String = "SELECT EmpFName, EmpCostRate FROM Employee; SELECT * FROM SecurityTable;" & _
                 "SELECT EGName, EmployeeID FROM EmployeeGroup JOIN EmployeeGroupDetail USING (EGID);" & _
-                "SELECT ClientCompany, Name, ClientMemo FROM Client JOIN TermsTable USING (TermID); SELECT ClientID, CliConLName FROM ClientContact;" & _
+                "SELECT ClientCompany, Name, ClientMemo, MainServiceTax FROM Client JOIN TermsTable USING (TermID); SELECT ClientID, CliConLName FROM ClientContact;" & _
                 "SELECT ClientID, FSID, FSExpID, BudgetID, ProjectMemo FROM Project; SELECT FSName, ActivityID FROM FeeSchedule JOIN FeeScheduleDetail USING (FSID);" & _
                 "SELECT FSName, ExpID FROM FeeScheduleExp JOIN FeeScheduleDetailExp USING (FSExpID);" & _
                 "SELECT BudgetGroupDesc, ActivityID, ExpID FROM Budget JOIN BudgetActivity USING (BudgetID) JOIN BudgetExpense USING (BudgetID);" & _
                 "SELECT ControlID FROM ProjectControl; SELECT Units FROM EmployeeProjectData; SELECT ActivityDescription FROM Activity;" & _
                 "SELECT AGDesc, ActivityID FROM ActivityGroup JOIN ActivityGroupDetail USING (AGID); SELECT ExpDescription FROM Expense;" & _
                 "SELECT XGName, ExpID FROM ExpenseGroup JOIN ExpenseGroupDetail USING (XGID);"
-            Assert.Equal(String.Join(vbLf, "Ann|12.5", "3|E1|RW", "Staff|E1", "Acme|Net 30|Ann's client", "C1|Day", "C1|FS1|EFS1|B1|O'Neil's", "Standard|A1", "Costs|X1", _
+            Assert.Equal(String.Join(vbLf, "Ann|12.5", "3|E1|RW", "Staff|E1", "Acme|Net 30|Ann's client|0.0", "C1|Day", "C1|FS1|EFS1|B1|O'Neil's", "Standard|A1", "Costs|X1", _
                                      "Phase one|A1|X1", "A1", "3.0", "Design", "Work|A1", "Taxi", "Travel|X1"), RunSql(receiver, query))
             Assert.True(files.All(Function(f) IO.File.ReadAllText(f).EndsWith("FILE PREVIOUSLY IMPORTED")))
             screen.cmdClose.PerformClick()
