@@ -552,7 +552,7 @@ checkversion3sql_Error:
             ls_errormsg = ls_errormsg + " Error reported by Data Engine is:" & vbLf
             ls_errormsg = ls_errormsg + ErrorToString((Err.Number))
             MsgBox(ls_errormsg, 48, "WARNING")
-            Resume Next
+            Resume checkversion3sql_Exit
         End If
 
 
@@ -560,7 +560,7 @@ checkversion3sql_Error:
             ls_errormsg = " BillQuick eTools can not locate your database on [" & gs_ServerName & "] SQL Server.." & vbLf
             ls_errormsg = ls_errormsg + " Database Name : " & filetocheck & vbLf
             MsgBox(ls_errormsg, 48, "WARNING")
-            Resume Next
+            Resume checkversion3sql_Exit
         End If
 
         If Err.Number = -2147217865 Then
@@ -574,8 +574,9 @@ checkversion3sql_Error:
             ls_errormsg = ls_errormsg + " Error reported by Data Engine is:" & vbLf & " "
             ls_errormsg = ls_errormsg + ErrorToString(Err.Number) & vbLf
             MsgBox(ls_errormsg, 48, "WARNING")
-            Resume Next
+            Resume checkversion3sql_Exit
         End If
+checkversion3sql_Exit:
         On Error Resume Next
 
 

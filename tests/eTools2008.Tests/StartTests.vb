@@ -116,6 +116,17 @@ Public Class StartTests
             Assert.Equal("DBName", wizard.WzTabcontrol.SelectedTab.Key)
             Assert.Contains(boxes.Texts, Function(t) t.Contains("Unable to find the specified database file"))
             Assert.Contains(boxes.Texts, Function(t) t.Contains("eTools cannot function until you select a valid database!"))
+
+            ' A server that is not there is reported, and the wizard stays on the page.
+            wizard.btnPrevious.PerformClick()
+            wizard.optOpenSQL.Checked = True
+            wizard.btnNext.PerformClick()
+            wizard.cmbServerName.Text = Path.Combine(Path.GetTempPath(), "etools-missing")
+            wizard.cmbDatabaseName.Text = "company"
+            boxes.Texts.Clear()
+            Assert.True(Threading.Tasks.Task.Run(Sub() wizard.btnNext.PerformClick()).Wait(10000))
+            Assert.Equal("DBName", wizard.WzTabcontrol.SelectedTab.Key)
+            Assert.Contains("Connect Error...", boxes.Texts.First())
             wizard.Dispose()
         End Using
     End Sub
