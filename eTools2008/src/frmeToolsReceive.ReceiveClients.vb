@@ -214,7 +214,9 @@ Partial Public Class frmeToolsReceive
                                 ' Column changes are held until EndEdit and then saved together by
                                 ' Update.
                                 lo_FindRow(0).BeginEdit()
-                                ' Text columns are always overwritten, even with an empty string.
+                                ' Text columns are always overwritten, even with an empty string, except the
+                                ' address columns: a sender that leaves out addresses sends them empty,
+                                ' so a blank there keeps the existing local value.
                                 lo_FindRow(0)("ClientCompany") = MyDataArrayClient(li_StartRecLoop + 1).Trim() & ""
                                 lo_FindRow(0)("ClientFedID") = MyDataArrayClient(li_StartRecLoop + 2).Trim() & ""
                                 lo_FindRow(0)("ClientMainSalt") = MyDataArrayClient(li_StartRecLoop + 3).Trim() & ""
@@ -226,14 +228,14 @@ Partial Public Class frmeToolsReceive
                                 lo_FindRow(0)("ClientMainFax") = MyDataArrayClient(li_StartRecLoop + 9).Trim() & ""
                                 lo_FindRow(0)("Status") = MyDataArrayClient(li_StartRecLoop + 10).Trim() & ""
                                 lo_FindRow(0)("EmployeeID") = MyDataArrayClient(li_StartRecLoop + 11).Trim() & ""
-                                lo_FindRow(0)("ClientStreet") = MyDataArrayClient(li_StartRecLoop + 12).Trim() & ""
-                                lo_FindRow(0)("ClientStreet2") = MyDataArrayClient(li_StartRecLoop + 13).Trim() & ""
-                                lo_FindRow(0)("ClientCity") = MyDataArrayClient(li_StartRecLoop + 14).Trim() & ""
-                                lo_FindRow(0)("ClientState") = MyDataArrayClient(li_StartRecLoop + 15).Trim() & ""
-                                lo_FindRow(0)("ClientCountry") = MyDataArrayClient(li_StartRecLoop + 16).Trim() & ""
-                                lo_FindRow(0)("ClientZip") = MyDataArrayClient(li_StartRecLoop + 17).Trim() & ""
-                                lo_FindRow(0)("ClientPhone") = MyDataArrayClient(li_StartRecLoop + 18).Trim() & ""
-                                lo_FindRow(0)("ClientFax") = MyDataArrayClient(li_StartRecLoop + 19).Trim() & ""
+                                If MyDataArrayClient(li_StartRecLoop + 12).Trim() <> "" Then lo_FindRow(0)("ClientStreet") = MyDataArrayClient(li_StartRecLoop + 12).Trim() & ""
+                                If MyDataArrayClient(li_StartRecLoop + 13).Trim() <> "" Then lo_FindRow(0)("ClientStreet2") = MyDataArrayClient(li_StartRecLoop + 13).Trim() & ""
+                                If MyDataArrayClient(li_StartRecLoop + 14).Trim() <> "" Then lo_FindRow(0)("ClientCity") = MyDataArrayClient(li_StartRecLoop + 14).Trim() & ""
+                                If MyDataArrayClient(li_StartRecLoop + 15).Trim() <> "" Then lo_FindRow(0)("ClientState") = MyDataArrayClient(li_StartRecLoop + 15).Trim() & ""
+                                If MyDataArrayClient(li_StartRecLoop + 16).Trim() <> "" Then lo_FindRow(0)("ClientCountry") = MyDataArrayClient(li_StartRecLoop + 16).Trim() & ""
+                                If MyDataArrayClient(li_StartRecLoop + 17).Trim() <> "" Then lo_FindRow(0)("ClientZip") = MyDataArrayClient(li_StartRecLoop + 17).Trim() & ""
+                                If MyDataArrayClient(li_StartRecLoop + 18).Trim() <> "" Then lo_FindRow(0)("ClientPhone") = MyDataArrayClient(li_StartRecLoop + 18).Trim() & ""
+                                If MyDataArrayClient(li_StartRecLoop + 19).Trim() <> "" Then lo_FindRow(0)("ClientFax") = MyDataArrayClient(li_StartRecLoop + 19).Trim() & ""
                                 lo_FindRow(0)("ClientEmail") = MyDataArrayClient(li_StartRecLoop + 20).Trim() & ""
                                 lo_FindRow(0)("MobileNumber") = MyDataArrayClient(li_StartRecLoop + 21).Trim() & ""
                                 lo_FindRow(0)("ClientURL") = MyDataArrayClient(li_StartRecLoop + 22).Trim() & ""

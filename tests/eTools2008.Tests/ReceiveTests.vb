@@ -113,6 +113,7 @@ Public Class ReceiveTests
             Next
 
             ' Both files at once; what the second repeats is asked about and kept (No).
+            Dim first As String = IO.File.ReadAllText(files(0))
             OpenNavigator(receiver)
             Dim screen As frmeToolsReceive = OpenReceive(inbox)
             ReceiveFiles(screen, files.ToArray())
@@ -128,6 +129,13 @@ Public Class ReceiveTests
             Assert.Equal(String.Join(vbLf, "Ann|12.5", "3|E1|RW", "Staff|E1", "Acme|Net 30|Ann's client|0.0", "C1|Day", "C1|FS1|EFS1|B1|O'Neil's", "Standard|A1", "Costs|X1", _
                                      "Phase one|A1|X1", "A1", "3.0", "Design", "Work|A1", "Taxi", "Travel|X1"), RunSql(receiver, query))
             Assert.True(files.All(Function(f) IO.File.ReadAllText(f).EndsWith("FILE PREVIOUSLY IMPORTED")))
+
+            ' Overwritten by a file sent without addresses, a client keeps its address.
+            RunSql(receiver, "UPDATE Client SET ClientStreet = '1 Main St';")
+            IO.File.WriteAllText(files(0), first)
+            screen.OptClientO.Checked = True
+            ReceiveFiles(screen, files(0))
+            Assert.Equal("Acme|1 Main St", RunSql(receiver, "SELECT ClientCompany, ClientStreet FROM Client;"))
             screen.cmdClose.PerformClick()
         End Using
     End Sub
