@@ -52,6 +52,9 @@ Partial Public Class frmMainUpdate
     ''' </summary>
     Private Sub OptVendor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptVendor.Click
         Try
+            ' The list changes, so the queries built for the previous one are dropped.
+            sSQLEV = ""
+            sSQLSec = ""
             Dim rs As OleDbDataAdapter
             Dim ds As New DataSet
             cmbemployee1.Text = ""
@@ -126,6 +129,9 @@ Partial Public Class frmMainUpdate
     ''' </summary>
     Private Sub OptBothEmpVen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptBothEmpVen.Click
         Try
+            ' The list changes, so the queries built for the previous one are dropped.
+            sSQLEV = ""
+            sSQLSec = ""
             Dim rs As OleDbDataAdapter
             Dim ds As New DataSet
             cmbemployee1.Text = ""
@@ -181,6 +187,9 @@ Partial Public Class frmMainUpdate
     ''' </summary>
     Private Sub OptEmployee_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptEmployee.Click
         Try
+            ' The list changes, so the queries built for the previous one are dropped.
+            sSQLEV = ""
+            sSQLSec = ""
             Dim rs As OleDbDataAdapter
             Dim ds As New DataSet
 

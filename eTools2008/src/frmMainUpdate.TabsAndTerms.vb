@@ -414,6 +414,8 @@ Partial Public Class frmMainUpdate
         Else
             ' In vendor mode, a checked box disables every filter group, View, security and the
             ' multi-employee text. Unchecking restores them, but the label text is left as set.
+            ' ChkEmpVen, hidden here, follows the box, because the query and the senders read it.
+            ChkEmpVen.CheckState = chkVendor.CheckState
             If chkVendor.CheckState = CheckState.Checked Then
                 FrEmpFil.Enabled = False
                 Frev1.Enabled = False

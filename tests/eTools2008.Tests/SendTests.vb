@@ -179,8 +179,21 @@ Public Class SendTests
             Assert.Equal("C3", lines(2).Split(CChar(vbTab))(2 + 34))
             Dim pc() As String = lines(4).Split(CChar(vbTab))
             Assert.Equal(103 * 6, Array.IndexOf(pc, "<AI/>") - Array.IndexOf(pc, "<AI>") - 1)
+
+            ' Employees picked in the navigator while the screen is open: the vendors' query is not
+            ' sent for them. Vendors again with "Do not send Vendor List" ticked: none are sent.
+            ClickMenu("mnuSendEmployees")
+            form.UltraTabControl1.Tabs("Client List").Selected = True
+            ClickBox(form.chkSkipEmail)
+            Assert.DoesNotContain(Sections(SaveLater(form, ".ot")), Function(t) t.StartsWith("<EV>"))
+            ClickMenu("mnuSendVendors")
+            ClickBox(form.chkVendor)
+            form.UltraTabControl1.Tabs("Client List").Selected = True
+            form.cmdRefresh.PerformClick()
+            ClickBox(form.chkSkipEmail)
+            Assert.DoesNotContain(Sections(SaveLater(form, ".ot")), Function(t) t.StartsWith("<EV>"))
             form.cmdclose.PerformClick()
-            Assert.Equal(New String() {"Message"}, Captions(boxes))
+            Assert.Equal(New String() {"Message", "Message", "Message"}, Captions(boxes))
         End Using
     End Sub
 
