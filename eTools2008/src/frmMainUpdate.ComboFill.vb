@@ -409,6 +409,11 @@ Partial Public Class frmMainUpdate
         isDirtyClient = True
 	End Sub
 	
+	Private Sub ChkClientAddress_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkClientAddress.Click
+        ' The box changes the columns that the client query selects.
+        isDirtyClient = True
+	End Sub
+	
 	Private Sub ChkProject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkProject.Click
         If ChkProject.CheckState = CheckState.Checked Then
             cmdView.Enabled = False

@@ -190,8 +190,11 @@ Public Class SendTests
             ClickBox(form.chkVendor)
             form.UltraTabControl1.Tabs("Client List").Selected = True
             form.cmdRefresh.PerformClick()
+            ' Addresses ticked after Refresh: the clients go with them.
+            ClickBox(form.ChkClientAddress)
             ClickBox(form.chkSkipEmail)
-            Assert.DoesNotContain(Sections(SaveLater(form, ".ot")), Function(t) t.StartsWith("<EV>"))
+            lines = SaveLater(form, ".ot")
+            Assert.Equal(New String() {"<C> C2 68", "<A> A1 17", "<PC> " & G & "5 8"}, Sections(lines))
             form.cmdclose.PerformClick()
             Assert.Equal(New String() {"Message", "Message", "Message"}, Captions(boxes))
         End Using
