@@ -260,7 +260,7 @@ Partial Public Class FrmStartUp
 
             Body = "The following file was sent by BillQuick eTools" & Chr(13) & Chr(10) & _
                    "Data file of BillQuick." & Chr(13) & Chr(10)
-            cleanFile = gf_CleanString(strBQFile)
+            cleanFile = strBQFile
             tempFile = cleanFile.Substring(cleanFile.LastIndexOfAny("\/".ToCharArray) + 1)
 
 

@@ -40,7 +40,9 @@ Public Class StartTests
 
     <Fact>
     Public Sub WizardGoesFromFirstPageToFinishAndSavesTheSettings()
-        Dim file As String = MakeCompanyFile()
+        ' The company file is in a folder with an apostrophe in its name.
+        Dim file As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "etools-" & Guid.NewGuid().ToString("N"), "O'Neil")).FullName, "company.mdb")
+        IO.File.Move(MakeCompanyFile(), file)
         Dim pages As New List(Of String)
         Using boxes As New MessageBoxes(DialogResult.No)
             Dim wizard As New FrmStartUp
@@ -87,7 +89,7 @@ Public Class StartTests
                 Threading.Thread.Sleep(20)
             Loop
             Assert.Contains(boxes.Texts, Function(t) t.Contains("Would you like to assign users now?"))
-            Assert.Contains(boxes.Texts, Function(t) t.StartsWith("DataFile Not Sent!"))
+            Assert.Contains(boxes.Texts, Function(t) t.StartsWith("DataFile Not Sent!") And Not t.Contains("Could not find"))
         End Using
         Assert.Equal({"Welcome", "BQDB", "DBName", "CoName", "LicReg", "SendData", "SMTPSettings", "DistDF", "ReceiveData", "AutoEmail", "AutoUpdate", "Finish"}, pages)
         ' The password file is made beside the company file.
