@@ -91,16 +91,18 @@ Partial Public Class FrmStartUp
             Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "UsePOPSSL", chkUseSSLPOP.Checked.ToString())
 
             'POP Port
-            If txtPopPort.Text = "" Then
-                ' When the POP port box is blank, the value of txtPort is saved instead; the SMTP
-                ' port below falls back to txtSPort the same way.
+            If txtPopPort.Text = "" Or txtPort.Text <> "" Then
+                ' Each port is taken from the box on the last page shown, and from the other box
+                ' when that one is blank: txtPort on the receive page comes after txtPopPort on the
+                ' advanced page, and txtSMTPPort on the advanced page, when it is shown, after
+                ' txtSPort on the send page.
                 Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "POPPort", txtPort.Text)
             Else
                 Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "POPPort", txtPopPort.Text)
             End If
 
             'SMTP Port
-            If txtSMTPPort.Text = "" Then
+            If txtSMTPPort.Text = "" Or Not GotoAdvSettings.Checked Then
                 Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "SMTPPort", txtSPort.Text)
             Else
                 Call gf_SaveRegSetting(gs_BQKey, "frmEmailSettings", "SMTPPort", txtSMTPPort.Text)

@@ -59,13 +59,18 @@ Public Class StartTests
                     ' Nothing listens for mail on this machine, so the data file's mail fails.
                     wizard.txtSMTPServer.Text = "127.0.0.1"
                 End Sub,
-                Sub() wizard.cmbDelivery.Text = "Network",
+                Sub()
+                    wizard.cmbDelivery.Text = "Network"
+                    wizard.txtPopPort.Text = "110"
+                End Sub,
                 Sub()
                     wizard.optmailyes.Checked = True
                     wizard.txtDBEmailTo.Text = "office@example.com"
                 End Sub,
                 Sub()
                     wizard.txtPOPServer.Text = "pop.example.com"
+                    ' The POP port typed on this later page is the one saved.
+                    wizard.txtPort.Text = "995"
                     wizard.txtUserName.Text = "field"
                     wizard.TxtEmailFrom.Text = "field@example.com"
                 End Sub,
@@ -98,10 +103,11 @@ Public Class StartTests
         Assert.Equal("JET", gf_GetfromReg(ProgramKey, "DataProvider"))
         Assert.Equal("1", gf_GetRegSetting("ET90", "GENERAL", "Load_Wizard", "0"))
         Assert.Equal("office@example.com", gf_GetRegSetting("ET90", "GENERAL", "txtSSendFrom", ""))
-        Assert.Equal("127.0.0.1|pop.example.com|Network|field|field@example.com|30", String.Join("|",
+        Assert.Equal("127.0.0.1|pop.example.com|Network|field|field@example.com|30|995", String.Join("|",
             gf_GetRegSetting("ET90", "frmEmailSettings", "SMTPServer", ""), gf_GetRegSetting("ET90", "frmEmailSettings", "POPServer", ""),
             gf_GetRegSetting("ET90", "frmEmailSettings", "DeliveryMethod", ""), gf_GetRegSetting("ET90", "frmEmailSettings", "POPUserName", ""),
-            gf_GetRegSetting("ET90", "frmEmailSettings", "EmailFrom", ""), gf_GetRegSetting("ET90", "FrmStartUp", "NotifyMinutes", "")))
+            gf_GetRegSetting("ET90", "frmEmailSettings", "EmailFrom", ""), gf_GetRegSetting("ET90", "FrmStartUp", "NotifyMinutes", ""),
+            gf_GetRegSetting("ET90", "frmEmailSettings", "POPPort", "")))
         Assert.Equal("False|0", gf_GetRegSetting("ET90", "FrmStartUp", "DOWNLOAD_DAILY", "") & "|" & gf_GetRegSetting("ET90", "GENERAL", "Auto_Update", ""))
     End Sub
 
