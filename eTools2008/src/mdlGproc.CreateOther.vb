@@ -367,6 +367,9 @@ Partial Module mdlGproc
 
         'Record 'E' to file based on ID numbers
         If frmMainUpdate.DefInstance.ChkExpense.CheckState <> CheckState.Checked Then
+            ' Rebuilt before the group sections are read, so they follow the same choice as the
+            ' expenses below.
+            If isDirtyExpense Then fp_BuildSQLString("EXP")
             'Initialize counter for file segments
             iexgCount = 0
 

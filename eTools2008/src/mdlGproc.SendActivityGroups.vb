@@ -33,6 +33,9 @@ Partial Module mdlGproc
         Dim MyACData As OleDbDataReader = Nothing
 
         If Not frmMainUpdate.DefInstance.ChkActivity.CheckState = CheckState.Checked Then
+            ' Rebuilt before the group sections are read, so they follow the same choice as the
+            ' activities below.
+            If isDirtyActivity Then fp_BuildSQLString("ACTIVITY")
             iagCount = 0
 
             'Sending Activity Group Information

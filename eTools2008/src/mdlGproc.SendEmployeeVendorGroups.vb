@@ -22,6 +22,9 @@ Partial Module mdlGproc
         ' A checked ChkEmpVen skips all three sections and still reports success through
         ' fb_DataOK.
         If frmMainUpdate.DefInstance.ChkEmpVen.CheckState = 1 Then GoTo ErrHandler1
+        ' Rebuilt before the group sections are read, so they follow the same choice as the
+        ' employees below.
+        If isDirtyEmpVen Then fp_BuildSQLString("EmpVen")
         iegCount = 0
         With objProg
             If sSQLEGID <> "" Then

@@ -142,6 +142,8 @@ Public Class SendTests
             "INSERT INTO Employee (EmployeeID, IsSub) VALUES ('E1', 0), ('V1', -1), ('V2', -1);" & _
             "INSERT INTO Client (ClientID) VALUES ('C1'), ('C2'), ('C3'), ('C4');" & _
             "INSERT INTO Activity (ActivityID, ActivityBillable) VALUES ('A1', -1), ('A2', 0);" & _
+            "INSERT INTO ActivityGroup VALUES ('AG1', 'Office'), ('AG2', 'Field');" & _
+            "INSERT INTO ActivityGroupDetail VALUES ('" & G & "3', 'A2', 'AG1'), ('" & G & "4', 'A1', 'AG2');" & _
             "INSERT INTO Expense (ExpID) VALUES ('X1');" & _
             "INSERT INTO ProjectControl (ProjectControlID, ProjectID, ControlType, ControlID) VALUES ('" & G & "5', 'P1', 2, 'A1'), ('" & G & "6', 'P1', 3, 'X1'), ('" & G & "7', 'P2', 2, 'A1');" & _
             "WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 102) INSERT INTO EmployeeProjectData (LineID, EmployeeID, ProjectID, ID, Units, IsExpense) " & _
@@ -195,8 +197,19 @@ Public Class SendTests
             ClickBox(form.chkSkipEmail)
             lines = SaveLater(form, ".ot")
             Assert.Equal(New String() {"<C> C2 68", "<A> A1 17", "<PC> " & G & "5 8"}, Sections(lines))
+
+            ' Activity groups: AG2 picked after Refresh and sent at once goes with its activity.
+            form.UltraTabControl1.Tabs("Activity Codes").Selected = True
+            form.optActiivtyGrp.PerformClick()
+            form.cmdRefresh.PerformClick()
+            Pick(form.cmbActivityGrp1, "AG2")
+            Pick(form.cmbActivityGrp2, "AG2")
+            ClickBox(form.chkSkipEmail)
+            lines = SaveLater(form, ".ot")
+            Assert.Equal("<AG>" & vbTab & "AG2" & vbTab & "Field" & vbTab & "<AG/>", lines(2))
+            Assert.Contains("<A> A1 17", Sections(lines))
             form.cmdclose.PerformClick()
-            Assert.Equal(New String() {"Message", "Message", "Message"}, Captions(boxes))
+            Assert.Equal(New String() {"Message", "Message", "Message", "Message"}, Captions(boxes))
         End Using
     End Sub
 
