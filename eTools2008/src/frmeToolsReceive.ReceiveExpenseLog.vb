@@ -25,7 +25,7 @@ Partial Public Class frmeToolsReceive
         Dim iEnd As Integer
         Dim vRecords() As String
         Dim i As Integer
-        Dim s_PrevProjIDChecked As String 'stores the proj ID not needing double checking
+        Dim s_PrevProjIDChecked As String 'stores the proj ID, with the employee ID, not needing double checking
         Dim sProject As String
         Dim sFileLocation As String
         Dim lDupeRecord As Integer
@@ -104,7 +104,7 @@ Partial Public Class frmeToolsReceive
 
                         Else
 
-                            If s_PrevProjIDChecked <> vRecords(i + 3).Trim & "" Then
+                            If s_PrevProjIDChecked <> vRecords(i + 3).Trim & vbTab & vRecords(i + 2).Trim Then
                                 sSQL = "SELECT COUNT(*) FROM Project WHERE ProjectID =?;"
                                 With comPRoj
                                     .Connection = cnGlobal
@@ -155,7 +155,7 @@ Partial Public Class frmeToolsReceive
                                     'Add missing Employee if Options != "do not add"
                                     Call fp_AddMissingEmpProjCli("", "", vRecords(i + 2).Trim, "", "")
 
-                                    s_PrevProjIDChecked = vRecords(i + 3).Trim & ""
+                                    s_PrevProjIDChecked = vRecords(i + 3).Trim & vbTab & vRecords(i + 2).Trim
                                 End If
 
                             End If

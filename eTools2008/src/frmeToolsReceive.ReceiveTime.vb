@@ -17,7 +17,7 @@ Partial Public Class frmeToolsReceive
         Dim sAllData As String
         Dim vRecords() As String
         Dim i As Integer
-        Dim s_PrevProjIDChecked As String 'stores the proj ID not needing double checking
+        Dim s_PrevProjIDChecked As String 'stores the proj ID, with the employee ID, not needing double checking
         Dim ss_SearchRec As String
         Dim sProject As String
         Dim sEmployee As String
@@ -146,10 +146,11 @@ Partial Public Class frmeToolsReceive
                             iErrorLineCount = iErrorLineCount + 1
                         Else
 
-                            ' A project is rechecked only when it differs from the last ID
-                            ' confirmed to exist. The ID is remembered only when the project was
-                            ' found.
-                            If s_PrevProjIDChecked <> vRecords(i + 3).Trim & "" Then
+                            ' A project is rechecked only when it, or the record's employee, differs
+                            ' from the last pair confirmed to exist, so a new employee on a known
+                            ' project is still added. The pair is remembered only when the project
+                            ' was found.
+                            If s_PrevProjIDChecked <> vRecords(i + 3).Trim & vbTab & vRecords(i + 2).Trim Then
                                 sSQL = "SELECT COUNT(*) FROM Project WHERE ProjectID =?;"
                                 'SQL query to check if the Project ID does not exist
                                 With comPRoj
@@ -213,7 +214,7 @@ Partial Public Class frmeToolsReceive
                                     Call fp_AddMissingEmpProjCli(sProject, sEmployee, vRecords(i + 2).Trim, "", "")
                                     'ENd Add missing
 
-                                    s_PrevProjIDChecked = vRecords(i + 3).Trim & ""
+                                    s_PrevProjIDChecked = vRecords(i + 3).Trim & vbTab & vRecords(i + 2).Trim
                                 End If
 
                             End If

@@ -26,14 +26,14 @@ Public Class ReceiveTests
             ClickMenu("mnuSendTE")
             Dim sent As String = SaveLater(frmMaintime.DefInstance, inbox)
 
-            ' The activities missing are added.
+            ' The activities and employees missing are added.
             OpenNavigator(receiver)
             Dim screen As frmeToolsReceive = OpenReceive(inbox)
             ReceiveFiles(screen, sent)
             Assert.Equal(String.Join(vbLf, G & "02|E2|P1|A2|1.0|Review|2008-03-01 00:00:00|0|||0|", _
-                                     G & "01|E1|P1|A1|2.5|Design|2008-03-02 00:00:00|-1|80.0|Memo one|-1|2.5", "A1", "A2"), _
+                                     G & "01|E1|P1|A1|2.5|Design|2008-03-02 00:00:00|-1|80.0|Memo one|-1|2.5", "A1", "A2", "E1", "E2"), _
                          RunSql(receiver, "SELECT TEID, EmployeeID, ProjectID, ActivityID, TEHours, TEDescription, TEDate, TEBill, TEBillRate, TEMemo, TEFlag2, aHours FROM TimeEntry ORDER BY TEDate;" & _
-                                          "SELECT ActivityID FROM Activity;"))
+                                          "SELECT ActivityID FROM Activity; SELECT EmployeeID FROM Employee ORDER BY 1;"))
             Assert.EndsWith("FILE PREVIOUSLY IMPORTED", IO.File.ReadAllText(sent))
             screen.cmdClose.PerformClick()
         End Using
