@@ -426,8 +426,9 @@ Partial Public Class frmMainUpdate
 			.Columns("EmpTitle").Width = 90
 			
 			' IsSub is styled only when employees and vendors are listed together. Only that
-			' option touches this column.
-			If OptBothEmpVen.Checked Then
+			' option's own list selects this column, not the list filled at load, where "Both"
+			' can be restored.
+			If OptBothEmpVen.Checked AndAlso .Columns.Exists("IsSub") Then
 				.Columns("IsSub").Style = Infragistics.Win.UltraWinGrid.ColumnStyle.CheckBox
 			End If
 		End With
@@ -456,7 +457,7 @@ Partial Public Class frmMainUpdate
                 .Columns("EmpTitle").Header.Caption = "Title"
                 .Columns("EmpTitle").Width = 90
 
-                If OptBothEmpVen.Checked Then
+                If OptBothEmpVen.Checked AndAlso .Columns.Exists("IsSub") Then
                     .Columns("IsSub").Style = Infragistics.Win.UltraWinGrid.ColumnStyle.CheckBox
                 End If
             End With

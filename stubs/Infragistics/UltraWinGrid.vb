@@ -107,6 +107,10 @@ Namespace Infragistics.Win.UltraWinGrid
         Protected Overrides Function GetKeyForItem(ByVal item As UltraGridColumn) As String
             Return item.Key
         End Function
+
+        Public Function Exists(ByVal key As String) As Boolean
+            Return Contains(key)
+        End Function
     End Class
 
     Public Class ColumnHeader

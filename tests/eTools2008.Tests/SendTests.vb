@@ -154,8 +154,12 @@ Public Class SendTests
             ' Vendors only, V2 typed as the start alone; billable activities; expenses counted, then
             ' set to "Do not send"; clients counted, then C2 to C3 picked; project control of P1 for
             ' activities and expenses, with its 103 allocated items: the file follows the screen.
+            ' The screen opens with "Both" remembered.
+            gf_SaveRegSetting("ET90", "frmMainUpdate", "chkSaveEmailAddress", "1")
+            gf_SaveRegSetting("ET90", "frmMainUpdate\EmployeeVendor", "OptBothEmpVen", "True")
             ClickMenu("mnuSendVendors")
             Dim form As frmMainUpdate = frmMainUpdate.DefInstance
+            Assert.Equal(2, form.cmbProjctn1.Rows.Count)
             form.cmbemployee1.Text = "V2"
             GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.cmbemployee1, {EventArgs.Empty})
             form.cmdRefresh.PerformClick()
@@ -208,6 +212,7 @@ Public Class SendTests
             lines = SaveLater(form, ".ot")
             Assert.Equal("<AG>" & vbTab & "AG2" & vbTab & "Field" & vbTab & "<AG/>", lines(2))
             Assert.Contains("<A> A1 17", Sections(lines))
+            form.chkSaveEmailAddress.Checked = False
             form.cmdclose.PerformClick()
             Assert.Equal(New String() {"Message", "Message", "Message", "Message"}, Captions(boxes))
         End Using
