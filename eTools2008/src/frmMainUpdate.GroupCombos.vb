@@ -32,6 +32,7 @@ Partial Public Class frmMainUpdate
             cmbDateEmployee2.Text = ""
             OptAllEmployee.Checked = True
             OptAllDateEmp.Checked = True
+            OptAllStateEmp.Checked = True
             ChkSecurity.Visible = False
             Frev1.Enabled = False
             Frev2.Enabled = False
@@ -91,6 +92,7 @@ Partial Public Class frmMainUpdate
             cmbDateEmployee2.Text = ""
             OptAllEmployee.Checked = True
             OptAllDateEmp.Checked = True
+            OptAllStateEmp.Checked = True
             ChkSecurity.Visible = False
             Frev1.Enabled = False
             Frev2.Enabled = False

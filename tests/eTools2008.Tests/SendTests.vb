@@ -212,6 +212,13 @@ Public Class SendTests
             lines = SaveLater(form, ".ot")
             Assert.Equal("<AG>" & vbTab & "AG2" & vbTab & "Field" & vbTab & "<AG/>", lines(2))
             Assert.Contains("<A> A1 17", Sections(lines))
+
+            ' Vendor groups after a state range: the range does not reach the group query.
+            form.UltraTabControl1.Tabs("Employee/Vendor").Selected = True
+            ClickBox(form.chkVendor)
+            form.OptFromStateEmp.Checked = True
+            form.OptVenGrp.PerformClick()
+            form.cmdRefresh.PerformClick()
             form.chkSaveEmailAddress.Checked = False
             form.cmdclose.PerformClick()
             Assert.Equal(New String() {"Message", "Message", "Message", "Message"}, Captions(boxes))
