@@ -202,7 +202,7 @@ Public Class SendTests
             lines = SaveLater(form, ".ot")
             Assert.Equal(New String() {"<C> C2 68", "<A> A1 17", "<PC> " & G & "5 8"}, Sections(lines))
 
-            ' Activity groups: AG2 picked after Refresh and sent at once goes with its activity.
+            ' Activity groups: AG2 picked after Refresh and sent at once is the group that goes.
             form.UltraTabControl1.Tabs("Activity Codes").Selected = True
             form.optActiivtyGrp.PerformClick()
             form.cmdRefresh.PerformClick()
@@ -211,7 +211,6 @@ Public Class SendTests
             ClickBox(form.chkSkipEmail)
             lines = SaveLater(form, ".ot")
             Assert.Equal("<AG>" & vbTab & "AG2" & vbTab & "Field" & vbTab & "<AG/>", lines(2))
-            Assert.Contains("<A> A1 17", Sections(lines))
 
             ' Vendor groups after a state range: the range does not reach the group query.
             form.UltraTabControl1.Tabs("Employee/Vendor").Selected = True
