@@ -11,8 +11,8 @@ Partial Public Class frmeToolsReceive
     ''' empty ID skips that record type.
     ''' </summary>
     Private Sub fp_AddMissingEmpProjCli(ByRef ProjectID As String, ByRef ClientID As String, ByRef employeeid As String, Optional ByVal pActivityID As String = "", Optional ByVal pExpenseID As String = "")
-        ' Any error jumps to the handler at the end, so every step after the failing one is
-        ' skipped for this call.
+        ' Any error jumps to the handler at the end, which shows it, so every step after the
+        ' failing one is skipped for this call.
         On Error GoTo Err_Renamed
         Dim lSep As Short
         Dim drProjRows() As DataRow
@@ -255,12 +255,10 @@ Partial Public Class frmeToolsReceive
                     .BeginEdit()
 
                     .Item("ActivityID") = Trim(pActivityID)
-                    ' The split uses the untrimmed ID and needs a colon. For example, "CON:01"
-                    ' gives code "CON" and sub "01". Without a colon, index 1 is out of range and
-                    ' control goes to the error handler, so no activity is inserted and the
-                    ' expense step is skipped.
+                    ' The split uses the untrimmed ID. For example, "CON:01" gives code "CON"
+                    ' and sub "01"; an ID without a colon gives an empty sub.
                     .Item("ActivityCode") = (pActivityID.Split(":"))(0)
-                    .Item("ActivitySub") = (pActivityID.Split(":"))(1)
+                    .Item("ActivitySub") = If(InStr(pActivityID, ":") > 0, Mid(pActivityID, InStr(pActivityID, ":") + 1), "")
                     .Item("ActivityBillable") = 0 'ActivityBillable
                     .Item("ActivityDescription") = "Please complete"
                     .Item("Tax1_Rate") = 0
@@ -324,6 +322,7 @@ Err_Renamed:
             dsClient.Tables("Client").RejectChanges()
             dsProject.Tables("Project").RejectChanges()
         End If
+        gp_ExceptionHandler(Err.GetException(), False, "eTools 2008")
 
     End Sub
 

@@ -53,7 +53,7 @@ Partial Public Class frmeToolsReceive
 
                     Dim PCID As String = gf_CleanString(MyDataArrayPC(lCount))
                     Dim PrID As String = gf_CleanString(MyDataArrayPC(lCount + 1))
-                    Dim ctrlType As String = gf_CleanString(MyDataArrayPC(lCount + 2))
+                    Dim ctrlType As Integer = Val(MyDataArrayPC(lCount + 2))
                     Dim ctrlID As String = gf_CleanString(MyDataArrayPC(lCount + 3))
 
                     bProj = False
@@ -93,9 +93,8 @@ Partial Public Class frmeToolsReceive
 
                             If OptProjctnABO.Checked Then
 
-                                ' ctrlType is a string compared with a number, so a non-numeric
-                                ' value throws and ends the import through Catch. Types 1, 2 and 3
-                                ' stand for employee, activity and expense code.
+                                ' Types 1, 2 and 3 stand for employee, activity and expense code.
+                                ' An empty type is 0 and matches none of them.
                                 If ctrlType = 1 Then
                                     sLabel = gs_Employee_CusLabels(0)
                                 ElseIf ctrlType = 2 Then
@@ -402,9 +401,12 @@ ProgressIt:
                                 Dim dRowEdit() As DataRow = dsProjectCtn.Tables("EmployeeProjectData").Select("LineID='" & sLineID.Trim & "'")
 
                                 dRowEdit(0).BeginEdit()
+                                dRowEdit(0)("EmployeeID") = MyDataArrayPC(lCount + 1).Trim & ""
                                 dRowEdit(0)("ProjectID") = MyDataArrayPC(lCount + 2).Trim & ""
-                                ' Overwriting an allocation changes only ProjectID. LastUpdated
-                                ' and the other fields keep their stored values.
+                                dRowEdit(0)("ID") = MyDataArrayPC(lCount + 3).Trim & ""
+                                dRowEdit(0)("Units") = MyDataArrayPC(lCount + 4).Trim & ""
+                                dRowEdit(0)("IsExpense") = MyDataArrayPC(lCount + 5).Trim & ""
+                                dRowEdit(0)("LastUpdated") = Now
                                 dRowEdit(0).EndEdit()
                                 dRowEdit(0) = Nothing
                                 OleDbDataAdapter_ProjCnt.Update(dsProjectCtn.Tables("EmployeeProjectData"))

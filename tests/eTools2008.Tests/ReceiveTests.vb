@@ -220,6 +220,17 @@ Public Class ReceiveTests
             Assert.Equal("A1", RunSql(receiver, "SELECT ControlID FROM ProjectControl;"))
             Assert.EndsWith("FILE PREVIOUSLY IMPORTED", IO.File.ReadAllText(pc))
             Assert.DoesNotContain(boxes.Texts, Function(t) t.Contains("valid data"))
+
+            ' Records without a control type, one a duplicate, overwritten and added (Yes); the
+            ' missing activity A8 added; an allocated item overwritten whole.
+            RunSql(receiver, "INSERT INTO EmployeeProjectData (LineID, EmployeeID, ProjectID, ID, Units) VALUES ('" & G & "13', 'E1', 'P1', 'A1', 3);")
+            IO.File.WriteAllText(pc, "eUpdate" & vbTab & "1" & vbTab & "END OF HEADER DATA" & vbCrLf & vbTab & "<PC>" & vbTab & String.Join(vbTab, G & "07", "P1", "", "A9", G & "11", "P1", "", "X9", G & "12", "P1", "2", "A8") & _
+                                   vbTab & "<PC/>" & vbTab & "<AI>" & vbTab & String.Join(vbTab, G & "13", "E2", "P1", "X1", "5", "True") & vbTab & "<AI/>")
+            boxes.Answer = DialogResult.Yes
+            ReceiveFiles(screen, pc)
+            Assert.Equal(String.Join(vbLf, "07|2|A9", "11||X9", "12|2|A8", "A8|", "E2|P1|X1|5.0|-1"), _
+                         RunSql(receiver, "SELECT substr(ProjectControlID, 35), ControlType, ControlID FROM ProjectControl ORDER BY 1;" & _
+                                          "SELECT ActivityCode, ActivitySub FROM Activity WHERE ActivityID = 'A8'; SELECT EmployeeID, ProjectID, ID, Units, IsExpense FROM EmployeeProjectData;"))
             screen.cmdClose.PerformClick()
         End Using
     End Sub
