@@ -148,11 +148,13 @@ Partial Module mdlGproc
                     s_ExpensExp += vbTab & l_Rs("ELChgAmt")
                 Else
                     If Not IsDBNull(l_Rs("ELChgAmt")) Then
-                        Dim dblCurCost As Double = l_Rs("ELCost") * frmMainExpense.DefInstance.txtCurMul.Text
+                        Dim dblCurCost As Double = If(IsDBNull(l_Rs("ELCost")), 0, l_Rs("ELCost")) * frmMainExpense.DefInstance.txtCurMul.Text
                         ' Here the charge is recomputed from the converted cost rather than scaled
                         ' from the stored amount. For example, cost 10, multiplier 1.5, units 2,
-                        ' markup 20, taxes 5+3+0: 15 * 2 * 1.2 * 1.08 = 38.88.
-                        Dim dblELChgAmt As Double = dblCurCost * l_Rs("ELUnits") * (1 + (l_Rs("ELMarkup") / 100)) * (1 + (l_Rs("ELTax1") + l_Rs("ELTax2") + l_Rs("ELTax3")) / 100)
+                        ' markup 20, taxes 5+3+0: 15 * 2 * 1.2 * 1.08 = 38.88. A null value counts
+                        ' as 0.
+                        Dim dblELChgAmt As Double = dblCurCost * If(IsDBNull(l_Rs("ELUnits")), 0, l_Rs("ELUnits")) * (1 + (If(IsDBNull(l_Rs("ELMarkup")), 0, l_Rs("ELMarkup")) / 100)) * _
+                            (1 + (If(IsDBNull(l_Rs("ELTax1")), 0, l_Rs("ELTax1")) + If(IsDBNull(l_Rs("ELTax2")), 0, l_Rs("ELTax2")) + If(IsDBNull(l_Rs("ELTax3")), 0, l_Rs("ELTax3"))) / 100)
                         s_ExpensExp = s_ExpensExp & vbTab & dblELChgAmt
                     Else
                         s_ExpensExp = s_ExpensExp & vbTab

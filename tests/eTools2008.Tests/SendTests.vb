@@ -58,6 +58,17 @@ Public Class SendTests
         Assert.Equal(New String() {G & "1", "E1", "P1", "X1", "Taxi", "12.5", "10", "True", "27.5", "", "", CStr(#3/2/2008#), "", "2"}, fields.Skip(41).Take(14))
         Assert.Equal(New String() {"False", "True", "<EL/>"}, {fields(8 + 24), fields(41 + 24), fields(74)})
         Assert.Equal(75, fields.Length)
+
+        ' With a multiplier of 2 the costs double and the charges are worked out again; the
+        ' entries have no taxes.
+        Using New MessageBoxes
+            ClickMenu("mnuSendEE")
+            frmMainExpense.DefInstance.txtCurMul.Text = "2"
+            frmMainExpense.DefInstance.cmdRefresh.PerformClick()
+            fields = OneLine(SaveLater(frmMainExpense.DefInstance, ".el"))
+            Assert.Equal(New String() {"180", "180", "25", "55"}, {fields(13), fields(16), fields(46), fields(49)})
+            frmMainExpense.DefInstance.cmdclose.PerformClick()
+        End Using
     End Sub
 
     <Fact>
