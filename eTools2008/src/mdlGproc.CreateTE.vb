@@ -214,7 +214,8 @@ Partial Module mdlGproc
                     cmdClientName.Dispose()
 
                 Catch ex As Exception
-
+                    ' A failed lookup leaves the same empty field, so the record keeps its length.
+                    sFileData += vbTab
                 End Try
 
                 frmProgress.UltraProgressBar1.Value = iCount
