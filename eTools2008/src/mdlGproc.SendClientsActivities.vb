@@ -16,6 +16,8 @@ Partial Module mdlGproc
         ' Any error jumps to ErrHandler before the WriteLine below runs, so a failed pass writes
         ' nothing to the file.
         On Error GoTo ErrHandler
+        Dim recDataClient As OleDbDataReader = Nothing
+        Dim commandClient As OleDbCommand = Nothing
         'Check to see if we have changed Client table Records
         If isDirtyClient = True Then
             ' The query is rebuilt only when client data changed; otherwise the sSQLCl already
@@ -28,8 +30,6 @@ Partial Module mdlGproc
             If rsCLCount > 0 Then
                 iCount = 0
 
-                Dim recDataClient As OleDbDataReader
-                Dim commandClient As OleDbCommand
 
                 Dim drRex() As DataRow      'Used to query datable
 
@@ -214,6 +214,9 @@ ErrHandler:
         ' The caller sees False; the partly built MyDataClient is never written.
         fb_DataOK = False
         MsgBox("Error No: " & Err.Number & " Occurred in Sending Client Information. ", MsgBoxStyle.OkOnly, "Error")
+        On Error Resume Next
+        If recDataClient IsNot Nothing Then recDataClient.Close()
+        If commandClient IsNot Nothing Then commandClient.Dispose()
         Return
 
     End Sub
@@ -225,6 +228,8 @@ ErrHandler:
     Public Sub fp_sendActivitydata(ByRef objProg As frmSendReceive)
 
         On Error GoTo ErrHandler
+        Dim recDataActivity As OleDbDataReader = Nothing
+        Dim commandActivity As OleDbCommand = Nothing
         'Check to see if we have changed Activity table Records
         If isDirtyActivity = True Then
             ' The query is rebuilt only when activity data changed; otherwise the existing sSQLAc
@@ -235,8 +240,6 @@ ErrHandler:
         If sSQLAc <> "" And frmMainUpdate.DefInstance.ChkActivity.CheckState = CheckState.Unchecked Then
             If rsACCount > 0 Then
                 iCount = 0
-                Dim recDataActivity As OleDbDataReader
-                Dim commandActivity As OleDbCommand
 
                 commandActivity = New OleDbCommand(sSQLAc, cnGlobal)
 
@@ -341,6 +344,9 @@ ErrHandler:
         End If
         MsgBox("Error No: " & Err.Number & " Occurred in Sending Activity Information. ", MsgBoxStyle.OkOnly, "Error")
         fb_DataOK = False
+        On Error Resume Next
+        If recDataActivity IsNot Nothing Then recDataActivity.Close()
+        If commandActivity IsNot Nothing Then commandActivity.Dispose()
         Return
     End Sub
 End Module

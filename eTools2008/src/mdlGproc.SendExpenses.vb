@@ -87,5 +87,8 @@ ErrFuzz:
         End If
         MsgBox("Error No: " & Err.Number & " Occurred in Sending Expense Information. ", MsgBoxStyle.OkOnly, "Error")
         fb_DataOK = False
+        On Error Resume Next
+        If rscontrol IsNot Nothing Then rscontrol.Close()
+        If cmdcontrol IsNot Nothing Then cmdcontrol.Dispose()
     End Sub
 End Module

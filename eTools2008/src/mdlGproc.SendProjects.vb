@@ -16,6 +16,8 @@ Partial Module mdlGproc
         On Error GoTo Err_Err
         Dim aRow() As DataRow
         Dim Project As String
+        Dim rsProject As OleDbDataReader = Nothing
+        Dim cm As OleDbCommand = Nothing
 
         ' The query is rebuilt only when the project selection has changed. Otherwise the sSQLPr
         ' from the earlier build is used again.
@@ -24,8 +26,6 @@ Partial Module mdlGproc
         ' set to True in that case.
         If sSQLPr <> "" And frmMainUpdate.DefInstance.ChkProject.CheckState = System.Windows.Forms.CheckState.Unchecked Then
             If rsPRCount > 0 Then
-                Dim rsProject As OleDbDataReader
-                Dim cm As OleDbCommand
                 iCount = 0
                 cm = New OleDbCommand(sSQLPr, cnGlobal)
                 rsProject = cm.ExecuteReader
@@ -183,10 +183,13 @@ Partial Module mdlGproc
         End If
         fb_DataOK = True
         Exit Sub
-' Any failure shows only the error number and sets fb_DataOK to False.
+' Any failure shows only the error number, sets fb_DataOK to False and closes the reader.
 Err_Err:
         MsgBox("Error No: " & Err.Number & " Occurred in Sending Project Information. ", MsgBoxStyle.OkOnly, "Error")
         fb_DataOK = False
+        On Error Resume Next
+        If rsProject IsNot Nothing Then rsProject.Close()
+        If cm IsNot Nothing Then cm.Dispose()
         Exit Sub
 
     End Sub
