@@ -404,7 +404,8 @@ ProgressIt:
                                 dRowEdit(0)("EmployeeID") = MyDataArrayPC(lCount + 1).Trim & ""
                                 dRowEdit(0)("ProjectID") = MyDataArrayPC(lCount + 2).Trim & ""
                                 dRowEdit(0)("ID") = MyDataArrayPC(lCount + 3).Trim & ""
-                                dRowEdit(0)("Units") = MyDataArrayPC(lCount + 4).Trim & ""
+                                ' Empty units, sent for a line without any, leave the stored units.
+                                If MyDataArrayPC(lCount + 4).Trim <> "" Then dRowEdit(0)("Units") = MyDataArrayPC(lCount + 4).Trim
                                 dRowEdit(0)("IsExpense") = MyDataArrayPC(lCount + 5).Trim & ""
                                 dRowEdit(0)("LastUpdated") = Now
                                 dRowEdit(0).EndEdit()
@@ -438,7 +439,7 @@ ProgressIt:
                         drow("EmployeeID") = MyDataArrayPC(lCount + 1).Trim & ""
                         drow("ProjectID") = MyDataArrayPC(lCount + 2).Trim & ""
                         drow("ID") = MyDataArrayPC(lCount + 3).Trim & ""
-                        drow("Units") = MyDataArrayPC(lCount + 4).Trim & ""
+                        If MyDataArrayPC(lCount + 4).Trim <> "" Then drow("Units") = MyDataArrayPC(lCount + 4).Trim
                         drow("IsExpense") = MyDataArrayPC(lCount + 5).Trim & ""
                         drow("LastUpdated") = Now
                         dsProjectCtn.Tables("EmployeeProjectData").Rows.Add(drow)

@@ -222,15 +222,15 @@ Public Class ReceiveTests
             Assert.DoesNotContain(boxes.Texts, Function(t) t.Contains("valid data"))
 
             ' Records without a control type, one a duplicate, overwritten and added (Yes); the
-            ' missing activity A8 added; an allocated item overwritten whole.
+            ' missing activity A8 added; an allocated item overwritten whole, one without units added.
             RunSql(receiver, "INSERT INTO EmployeeProjectData (LineID, EmployeeID, ProjectID, ID, Units) VALUES ('" & G & "13', 'E1', 'P1', 'A1', 3);")
             IO.File.WriteAllText(pc, "eUpdate" & vbTab & "1" & vbTab & "END OF HEADER DATA" & vbCrLf & vbTab & "<PC>" & vbTab & String.Join(vbTab, G & "07", "P1", "", "A9", G & "11", "P1", "", "X9", G & "12", "P1", "2", "A8") & _
-                                   vbTab & "<PC/>" & vbTab & "<AI>" & vbTab & String.Join(vbTab, G & "13", "E2", "P1", "X1", "5", "True") & vbTab & "<AI/>")
+                                   vbTab & "<PC/>" & vbTab & "<AI>" & vbTab & String.Join(vbTab, G & "13", "E2", "P1", "X1", "5", "True", G & "14", "E1", "P1", "A1", "", "False") & vbTab & "<AI/>")
             boxes.Answer = DialogResult.Yes
             ReceiveFiles(screen, pc)
-            Assert.Equal(String.Join(vbLf, "07|2|A9", "11||X9", "12|2|A8", "A8|", "E2|P1|X1|5.0|-1"), _
+            Assert.Equal(String.Join(vbLf, "07|2|A9", "11||X9", "12|2|A8", "A8|", "E2|P1|X1|5.0|-1", "E1|P1|A1||0"), _
                          RunSql(receiver, "SELECT substr(ProjectControlID, 35), ControlType, ControlID FROM ProjectControl ORDER BY 1;" & _
-                                          "SELECT ActivityCode, ActivitySub FROM Activity WHERE ActivityID = 'A8'; SELECT EmployeeID, ProjectID, ID, Units, IsExpense FROM EmployeeProjectData;"))
+                                          "SELECT ActivityCode, ActivitySub FROM Activity WHERE ActivityID = 'A8'; SELECT EmployeeID, ProjectID, ID, Units, IsExpense FROM EmployeeProjectData ORDER BY LineID;"))
             screen.cmdClose.PerformClick()
         End Using
     End Sub
