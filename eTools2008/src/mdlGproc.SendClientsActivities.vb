@@ -30,7 +30,6 @@ Partial Module mdlGproc
             If rsCLCount > 0 Then
                 iCount = 0
 
-
                 Dim drRex() As DataRow      'Used to query datable
 
                 ' cnGlobal must already be open for ExecuteReader to run.
